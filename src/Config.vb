@@ -18,7 +18,7 @@ Public Class Config
         TopMarginTextBox.Text = TopMargin
         ' Only UserLevel 0 keeps saving enabled; every other level can view but not edit.
         If UserLevel <> 0 Then EditButton.Enabled = False
-        Me.Text = "公司信息配置-" + Modcon.CompanyName + "-" + SoftInfo
+        Me.Text = "公司信息配置-" + Modcon.CompanyName + "-" + Modcon.SoftInfo
     End Sub
 
     Private Sub EditButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditButton.Click

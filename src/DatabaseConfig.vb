@@ -39,7 +39,7 @@ Public Class DatabaseConfig
         CreateDatabaseButton.Visible = False
         CreateTableButton.Visible = False
 
-        Me.Text = "数据库配置" & "-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "数据库配置" & "-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
 
     End Sub
 

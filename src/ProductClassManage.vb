@@ -10,7 +10,7 @@ Public Class ProductClassManage
             Me.EditButton.Enabled = False
             Me.DeleteButton.Enabled = False
         End If
-        Me.Text = "商品类别管理" & "-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "商品类别管理" & "-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
 
     Sub ShowClassList()

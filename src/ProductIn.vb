@@ -213,7 +213,7 @@ MiarcCode:
             Next
             TClass.CloseDB()
         End If
-        Me.Text = "商品入库-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "商品入库-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
 
     Private Sub ProductDataGridView_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ProductDataGridView.MouseDoubleClick

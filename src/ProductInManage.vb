@@ -52,7 +52,7 @@ Public Class ProductInManage
         SelectRevokeButton.Enabled = ModFunction.RoleCheck(UserLevel, "ProductInManage")
         EditProductAccessDescribeButton.Enabled = ModFunction.RoleCheck(UserLevel, "ProductInManage")
 
-        Me.Text = "商品入库管理-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "商品入库管理-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
     Private Sub LoadClassComboBox(ByVal StrSql As String, Optional ByVal HeadStr As String = Nothing)
         Dim T_HeadStr As String = HeadStr

@@ -77,7 +77,7 @@ Partial Public Class ProductManage
         UnitComboBox.Items.Add("L")
 
         '标题
-        Me.Text = "商品管理" & "-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "商品管理" & "-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
         BarcodeTextBox.Text = ""
         ByBarcodeCheckBox.Checked = True
         ByBarcodeTextBox.Focus()

@@ -116,7 +116,7 @@ Partial Public Class ProductOut
             Next
             ShopData.CloseDB()
         End If
-        Me.Text = "商品出库" + "-" + Modcon.CompanyName + "-" + SoftInfo
+        Me.Text = "商品出库" + "-" + Modcon.CompanyName + "-" + Modcon.SoftInfo
     End Sub
     Private Sub ClassTreeView_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles ClassTreeView.AfterSelect
         Dim ShopData As New ClassData

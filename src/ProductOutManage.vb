@@ -58,7 +58,7 @@ Public Class ProductOutManage
         CountProfitButton.Enabled = RoleCheck(UserLevel, "ProductOutManage")
         EditProductAccessDescribeButton.Enabled = RoleCheck(UserLevel, "ProductOutManage")
 
-        Me.Text = "商品出库管理-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "商品出库管理-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String)
         Dim HeadString As String = HeadStr

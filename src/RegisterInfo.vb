@@ -34,7 +34,7 @@ Public Class RegisterInfo
             Me.Close()
         End If
 
-        Me.Text = "注册信息" & "-" & CompanyName & "-" & SoftInfo
+        Me.Text = "注册信息" & "-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
 
     End Sub
 

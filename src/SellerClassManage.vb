@@ -9,7 +9,7 @@ Public Class SellerClassManage
         sender.ImeMode = Windows.Forms.ImeMode.OnHalf '输入法默认显示为中文
         ClassTreeView.Nodes.Clear()  '加载TreeView
         ShowClassList() '加载类表
-        Me.Text = "代理商类别管理-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "代理商类别管理-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
     Sub ShowClassList()
         Dim StrSql As String

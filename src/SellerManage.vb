@@ -13,7 +13,7 @@ Public Class SellerManage
         SellerDataGridView.AllowUserToAddRows = False
         ' Export is enabled only when RoleCheck allows this user level for SellerManage.
         ExcelButton.Enabled = RoleCheck(UserLevel, "SellerManage")
-        Me.Text = "代理商管理" & "-" & CompanyName & "-" & SoftInfo
+        Me.Text = "代理商管理" & "-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
 
     '列表显示代理商分类
@@ -305,7 +305,7 @@ Public Class SellerManage
         myint = 1
         j = 0
         Dim objbook As Object = excelapp.Workbooks.Add   ' 新建EXCEL工作簿
-        objbook.Application.ActiveWindow.Caption = CompanyName & "代理商表" & Now().ToString("yyyyMMdd") '声明工作薄标题
+        objbook.Application.ActiveWindow.Caption = Modcon.CompanyName & "代理商表" & Now().ToString("yyyyMMdd") '声明工作薄标题
         Dim hdObj As Object = objbook.Worksheets("sheet1")
         '设置标题
         With hdObj
@@ -329,7 +329,7 @@ Public Class SellerManage
             .ReadingOrder = -5002
             .MergeCells = True
         End With
-        mystr = "" & CompanyName & "代理商表（日期：" & Now().ToString("yyyy-MM-dd") & "）" & vbLf
+        mystr = "" & Modcon.CompanyName & "代理商表（日期：" & Now().ToString("yyyy-MM-dd") & "）" & vbLf
         excelapp.Cells(myint, 1) = mystr
         myint = myint + 1
         '填写列标题
@@ -378,7 +378,7 @@ Public Class SellerManage
         ' Row layout is title in row 1, headers in row 2, data from row 3, footer on the row after
         ' the last data row. So myint - 3 equals the data row count: 5 sellers put the footer on
         ' row 8, and 8 - 3 = 5.
-        excelapp.Cells(myint, 1) = vbLf & "代理商总数：" & CStr(myint - 3) & " 位 " & vbLf & vbLf & CompanyName & "  电话：" & Telephone & " 地址：" & Address & vbLf
+        excelapp.Cells(myint, 1) = vbLf & "代理商总数：" & CStr(myint - 3) & " 位 " & vbLf & vbLf & Modcon.CompanyName & "  电话：" & Telephone & " 地址：" & Address & vbLf
         Dim ps As Object = hdObj.PageSetup  '设置页面
         ps = Nothing
         excelapp.Visible = True

@@ -13,7 +13,7 @@ Public Class SupplierClassManage
         sender.ImeMode = ImeMode.OnHalf
         ClassTreeView.Nodes.Clear()
         ShowClassList()
-        Me.Text = "供应商类别管理-" + Modcon.CompanyName + "-" + SoftInfo
+        Me.Text = "供应商类别管理-" + Modcon.CompanyName + "-" + Modcon.SoftInfo
     End Sub
     Public Sub ShowClassList()
         Dim StrSql As Object = "select ClassName From SupplierClass"

@@ -19,7 +19,7 @@ Public Class SupplierManage
         '判断浏览权限
         ExcelButton.Enabled = RoleCheck(UserLevel, "SupplierManage")
 
-        Me.Text = "供就商管理-" + Modcon.CompanyName + "-" + SoftInfo
+        Me.Text = "供就商管理-" + Modcon.CompanyName + "-" + Modcon.SoftInfo
     End Sub
     '显示分类
     Public Sub ShowClassList()

@@ -13,7 +13,7 @@ Public Class UserManage
 
         ExcelButton.Enabled = RoleCheck(UserLevel, "UserManage")
 
-        Me.Text = "用户管理-" & Modcon.CompanyName & "-" & SoftInfo
+        Me.Text = "用户管理-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
 
     Public Sub ShowClassList()
