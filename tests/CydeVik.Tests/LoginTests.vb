@@ -41,4 +41,33 @@ Public Class LoginTests
         Assert.Equal({"密码和账号不符，请重试，并检查该账号是否存在。"}, Ui.Messages)
         Assert.Equal("", CydeVik.My.Forms.Login.TextBox2.Text)
     End Sub
+
+    <Fact>
+    Public Sub RefusalsAndReset()
+        Dim Login = CydeVik.My.Forms.Login
+        Ui.Answering(Sub() Login.Show())
+        For Each Entry In {({"", "123"}), ({"ad'min", "123"}), ({"admin", "1'23"})}
+            Login.TextBox1.Text = Entry(0)
+            Login.TextBox2.Text = Entry(1)
+            Ui.Answering(Sub() Login.LoginButton.PerformClick())
+        Next
+        Login.TextBox1.Text = "admin"
+        Login.TextBox2.Text = "123"
+        For Each Radio In {Login.SellerRadioButton, Login.SupplierRadioButton}
+            Radio.Checked = True
+            Ui.Answering(Sub() Login.LoginButton.PerformClick())
+        Next
+        Assert.Equal({"用户名不能为空", "登录错误", "登录错误", "暂未开放！", "暂未开放！"}, Ui.Messages)
+        Login.ResetButton.PerformClick()
+        Assert.Equal("", Login.TextBox1.Text & Login.TextBox2.Text)
+        Assert.Empty(Application.OpenForms.OfType(Of CydeVik.MainManage))
+    End Sub
+
+    <Fact>
+    Public Sub MissingDatabaseDisablesLogin()
+        IO.File.Delete(IO.Path.Combine(Ui.StartupFolder, "ShopData.mdb"))
+        Ui.Answering(Sub() CydeVik.My.Forms.Login.Show())
+        Assert.Equal({"数据库接失败！请检查数据库是否存在！", "数据库接失败！"}, Ui.Messages)
+        Assert.False(CydeVik.My.Forms.Login.LoginButton.Enabled)
+    End Sub
 End Class
