@@ -24,6 +24,7 @@ Public Module Ui
         IO.File.Delete(IO.Path.Combine(StartupFolder, "config.xml"))
         Messages.Clear()
         CydeVik.Modcon.SoftVersion = False
+        CydeVik.Modcon.DatabaseConnect = False
     End Sub
 
     ''' <summary>
