@@ -83,6 +83,10 @@ Public Class StringPrintDocument
     End Sub
     Protected Overrides Sub OnPrintPage(ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
         MyBase.OnPrintPage(ev)
+        ' Hundredths of an inch drawn as points scaled by 0.72: Mono's printer page sets text in
+        ' points whatever the page unit, so only this keeps text, its clip and the lines together.
+        ev.Graphics.PageUnit = GraphicsUnit.Point
+        ev.Graphics.ScaleTransform(0.72F, 0.72F)
         Dim PrintX_unit As Integer
         Dim CurrentLine As Single = 0
         Dim firstMargin As Single
