@@ -21,20 +21,40 @@ Public Class PrintDataTable
 
     Protected Overrides Sub OnPrintPage(ByVal ev As PrintPageEventArgs)
         MyBase.OnPrintPage(ev)
-        Dim LineHeight As Single = PrintFont.GetHeight(ev.Graphics) * 1.5
-        Dim ColWidth As Single = ev.MarginBounds.Width / Math.Max(PrintTable.Columns.Count, 1)
-        Dim CurrentLine As Single = ev.MarginBounds.Top
-        Dim Cell As RectangleF
+        ' Laid out in points (the margins are in hundredths of an inch): Mono's printer page sets
+        ' text in points whatever the page unit.
+        ev.Graphics.PageUnit = GraphicsUnit.Point
+        Dim Area As New RectangleF(ev.MarginBounds.X * 0.72F, ev.MarginBounds.Y * 0.72F, ev.MarginBounds.Width * 0.72F, ev.MarginBounds.Height * 0.72F)
+        ' Each column is as wide as its widest text; when they overrun the page, the table and its
+        ' fonts shrink alike to the page's width.
+        Dim Widths(PrintTable.Columns.Count - 1) As Single
         For c = 0 To PrintTable.Columns.Count - 1
-            Cell = New RectangleF(ev.MarginBounds.Left + c * ColWidth, CurrentLine, ColWidth, LineHeight)
-            ev.Graphics.DrawString(PrintTable.Columns(c).ColumnName, HeadFont, Brushes.Black, Cell)
+            Widths(c) = ev.Graphics.MeasureString(PrintTable.Columns(c).ColumnName, HeadFont).Width + 6
+            For Each Row As DataRow In PrintTable.Rows
+                Widths(c) = Math.Max(Widths(c), ev.Graphics.MeasureString(Row(c).ToString, PrintFont).Width + 6)
+            Next
+        Next
+        Dim Scale As Single = Math.Min(1, Area.Width / Math.Max(Widths.Sum, 1))
+        Dim CellFont As New Font(PrintFont.FontFamily, PrintFont.SizeInPoints * Scale)
+        Dim HeadCellFont As New Font(HeadFont.FontFamily, HeadFont.SizeInPoints * Scale, HeadFont.Style)
+        Dim LineHeight As Single = CellFont.GetHeight(ev.Graphics) * 1.5
+        Dim OneLine As New StringFormat(StringFormatFlags.NoWrap)
+        Dim CurrentLine As Single = Area.Top
+        Dim Cell As RectangleF
+        Dim Left As Single = Area.Left
+        For c = 0 To PrintTable.Columns.Count - 1
+            Cell = New RectangleF(Left, CurrentLine, Widths(c) * Scale, LineHeight)
+            ev.Graphics.DrawString(PrintTable.Columns(c).ColumnName, HeadCellFont, Brushes.Black, Cell, OneLine)
+            Left += Cell.Width
         Next
         CurrentLine += LineHeight
-        ev.Graphics.DrawLine(Pens.Black, ev.MarginBounds.Left, CurrentLine, ev.MarginBounds.Right, CurrentLine)
-        While RowIndex < PrintTable.Rows.Count And CurrentLine + LineHeight <= ev.MarginBounds.Bottom
+        ev.Graphics.DrawLine(Pens.Black, Area.Left, CurrentLine, Area.Right, CurrentLine)
+        While RowIndex < PrintTable.Rows.Count And CurrentLine + LineHeight <= Area.Bottom
+            Left = Area.Left
             For c = 0 To PrintTable.Columns.Count - 1
-                Cell = New RectangleF(ev.MarginBounds.Left + c * ColWidth, CurrentLine, ColWidth, LineHeight)
-                ev.Graphics.DrawString(PrintTable.Rows(RowIndex)(c).ToString, PrintFont, Brushes.Black, Cell)
+                Cell = New RectangleF(Left, CurrentLine, Widths(c) * Scale, LineHeight)
+                ev.Graphics.DrawString(PrintTable.Rows(RowIndex)(c).ToString, CellFont, Brushes.Black, Cell, OneLine)
+                Left += Cell.Width
             Next
             CurrentLine += LineHeight
             RowIndex += 1
