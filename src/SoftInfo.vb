@@ -6,7 +6,7 @@ Public Class SoftInfo
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Percent-encodes the GB2312 bytes of the company name, so the support site must decode
         ' the query as GB2312.
-        System.Diagnostics.Process.Start("http://www.support-one.example/Index.html?source=" & System.Web.HttpUtility.UrlEncode(Modcon.CompanyName, System.Text.Encoding.GetEncoding("GB2312")))
+        System.Diagnostics.Process.Start("iexplore.exe", "http://www.support-one.example/Index.html?source=" & System.Web.HttpUtility.UrlEncode(Modcon.CompanyName, System.Text.Encoding.GetEncoding("GB2312")))
     End Sub
 
     Private Sub SoftInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -30,6 +30,6 @@ Public Class SoftInfo
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         ' Keep this encoding identical to LinkLabel1's.
-        System.Diagnostics.Process.Start("http://www.support-two.example/Index.html?source=" & System.Web.HttpUtility.UrlEncode(Modcon.CompanyName, System.Text.Encoding.GetEncoding("GB2312")))
+        System.Diagnostics.Process.Start("iexplore.exe", "http://www.support-two.example/Index.html?source=" & System.Web.HttpUtility.UrlEncode(Modcon.CompanyName, System.Text.Encoding.GetEncoding("GB2312")))
     End Sub
 End Class
