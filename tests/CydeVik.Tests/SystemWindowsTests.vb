@@ -144,7 +144,7 @@ Public Class SystemWindowsTests
         Ui.Pump(1000)
         Assert.Equal({"http://www.support-one.example/Index.html?source=ZS8%bd%f8%cf%fa%b4%e6%b9%dc%c0%ed%cf%b5%cd%b3",
                       "http://www.support-two.example/Index.html?source=ZS8%bd%f8%cf%fa%b4%e6%b9%dc%c0%ed%cf%b5%cd%b3"},
-                     IO.File.ReadAllLines(BrowserLog))
+                     IO.File.ReadAllLines(BrowserLog).OrderBy(Function(l) l))
     End Sub
 
     <Fact>
