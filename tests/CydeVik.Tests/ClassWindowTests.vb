@@ -5,10 +5,10 @@ Imports System.Reflection
 ''' </summary>
 Public Module MasterData
     ''' <summary>
-    ''' Signs in as admin and clicks the named main-window button on its tab. A window it shows
-    ''' modally gets Work run in it (posted, so that the answering timer goes on ticking
-    ''' meanwhile), then is closed and disposed; Work's failure is raised here. The message boxes
-    ''' are answered by Answers.
+    ''' Signs in as admin and clicks the named main-window button on its tab, then runs Work in the
+    ''' window it opens, and disposes of it. In a modal window Work is posted, so that the
+    ''' answering timer goes on ticking meanwhile, and its failure is raised here. The message
+    ''' boxes are answered by Answers.
     ''' </summary>
     Public Sub Open(Of T As Form)(ByVal Button As String, ByVal Work As Action(Of T), Optional ByVal Answers As String = "OK,Yes,确定,是")
         Dim Main = Ui.SignIn("admin", "123")
@@ -19,7 +19,7 @@ Public Module MasterData
         Dim Failure As Exception = Nothing
         Ui.Answering(Sub() Clicked.PerformClick(), Answers,
                      Function(f)
-                         If Window IsNot Nothing OrElse Not TypeOf f Is T Then Return False
+                         If Window IsNot Nothing OrElse Not TypeOf f Is T OrElse Not f.Modal Then Return False
                          Window = f
                          f.BeginInvoke(Sub()
                                            Try
@@ -31,7 +31,10 @@ Public Module MasterData
                                        End Sub)
                          Return True
                      End Function)
-        Assert.True(Window IsNot Nothing, "no " & GetType(T).Name & " opened")
+        If Window Is Nothing Then
+            Window = Application.OpenForms.OfType(Of T).Single
+            Ui.Answering(Sub() Work(Window), Answers)
+        End If
         Window.Dispose()
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
@@ -46,6 +49,14 @@ Public Module MasterData
         Grid.CurrentCell = Grid.Rows(Row).Cells(0)
         Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(0, Row, False)
         GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(MouseButtons.Left, 1, Cell.X + 2, Cell.Y + 2, 0)})
+    End Sub
+
+    ''' <summary>Clicks a row of the grid, then Change, sets one field and submits.</summary>
+    Public Sub Change(ByVal w As Form, ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Field As String, ByVal Value As String)
+        ClickRow(Grid, Row)
+        Find(w, "ChangeButton").PerformClick()
+        Find(w, Field).Text = Value
+        Find(w, "SubmitButton").PerformClick()
     End Sub
 
     ''' <summary>The tree as names joined by |, each indented two spaces a level.</summary>
