@@ -29,6 +29,7 @@ Public Class PartyWindowTests
             Sub(w)
                 Dim Grid As DataGridView = Find(w, GridName)
                 Dim Tree As TreeView = Find(w, "ClassTreeView")
+                Assert.EndsWith("-ZS8进销存管理系统-ZS8进销存管理软件", w.Text)
                 Seen.Add(MasterData.TreeText(Tree))
                 Find(w, "AddButton").PerformClick()
                 Dim Chooser As ComboBox = Find(w, "ClassComboBox")
