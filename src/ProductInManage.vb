@@ -85,9 +85,9 @@ Public Class ProductInManage
         End If
         If ByDateCheckBox.Checked Then
             If SoftVersion Then
-                sql = sql & " And A.RecordTime Between '" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "' and '" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '00:00:00'") & "'"
+                sql = sql & " And A.RecordTime Between '" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "' and '" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '23:59:59'") & "'"
             Else
-                sql = sql & " And A.RecordTime Between #" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "# and #" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '00:00:00'") & "#"
+                sql = sql & " And A.RecordTime Between #" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "# and #" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '23:59:59'") & "#"
             End If
         End If
         If ByListCheckBox.Checked Then

@@ -92,9 +92,9 @@ Public Class ProductOutManage
 
         If ByDateCheckBox.Checked = True Then   '日期检索
             If SoftVersion = True Then
-                StrSql = StrSql & " And A.RecordTime Between '" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "' and '" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '00:00:00'") & "'"
+                StrSql = StrSql & " And A.RecordTime Between '" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "' and '" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '23:59:59'") & "'"
             Else
-                StrSql = StrSql & " And A.RecordTime Between #" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "# and #" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '00:00:00'") & "#"
+                StrSql = StrSql & " And A.RecordTime Between #" & ByDateTimePicker1.Value.ToString("yyyy-MM-dd '00:00:00'") & "# and #" & ByDateTimePicker2.Value.ToString("yyyy-MM-dd '23:59:59'") & "#"
             End If
 
         End If
