@@ -3,6 +3,7 @@
 ' opens the SQLite file at that path through Mono.Data.Sqlite, and the Jet SQL is turned into
 ' SQLite's by SqlTranslator. A connection string that names no provider goes to SQL Server through
 ' SqlClient, as the SQL Server provider would. Engine errors surface as OleDbException.
+' A reader takes its rows at once, so that one left open holds no lock, as under Jet.
 Imports System.Data.Common
 
 Namespace Global.System.Data.OleDb
@@ -248,31 +249,45 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    ''' <summary>
+    ''' Holds the rows, read at once: Jet lets other connections write while a reader is left open,
+    ''' but SQLite would keep its lock until the reader is closed, and not every caller closes it.
+    ''' </summary>
     Public Class OleDbDataReader
-        Private Inner As DbDataReader
+        Private Names As New Collections.Generic.List(Of String)
+        Private Rows As New Collections.Generic.List(Of Object())
+        Private Row As Integer = -1
 
         Friend Sub New(ByVal Inner As DbDataReader)
-            Me.Inner = Inner
+            For i = 0 To Inner.FieldCount - 1
+                Names.Add(Inner.GetName(i))
+            Next
+            While Inner.Read()
+                Dim Values(Inner.FieldCount - 1) As Object
+                Inner.GetValues(Values)
+                Rows.Add(Values)
+            End While
+            Inner.Close()
         End Sub
 
         Public Function Read() As Boolean
-            Return Inner.Read()
+            Row += 1
+            Return Row < Rows.Count
         End Function
 
         Default Public ReadOnly Property Item(ByVal Name As String) As Object
             Get
-                Return Inner(Name)
+                Return Rows(Row)(Names.FindIndex(Function(n) String.Equals(n, Name, StringComparison.OrdinalIgnoreCase)))
             End Get
         End Property
 
         Default Public ReadOnly Property Item(ByVal Ordinal As Integer) As Object
             Get
-                Return Inner(Ordinal)
+                Return Rows(Row)(Ordinal)
             End Get
         End Property
 
         Public Sub Close()
-            Inner.Close()
         End Sub
     End Class
 
