@@ -31,10 +31,12 @@ Public Module Ui
     ''' Runs an action while a timer answers what comes up: each message box is recorded and
     ''' answered by its button whose text starts with one of the answers (else its first
     ''' button); any other new form goes to onForm, which returns True when it is done with it.
+    ''' Answers separated by ; go to the message boxes in turn, the last one to all that follow.
     ''' </summary>
     Public Sub Answering(ByVal Action As Action, Optional ByVal Answers As String = "OK,Yes,确定,是", Optional ByVal OnForm As Func(Of Form, Boolean) = Nothing)
         Dim Before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList
         Dim Done As New List(Of Form)
+        Dim Turns() As String = Answers.Split(";"c), Turn As Integer = 0
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
@@ -43,7 +45,8 @@ Public Module Ui
                                        Done.Add(f)
                                        Messages.Add(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                                        Dim Buttons() As Button = f.GetType.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                                       Dim Chosen = Buttons.Where(Function(b) b IsNot Nothing AndAlso Answers.Split(","c).Any(Function(a) b.Text.StartsWith(a))).FirstOrDefault
+                                       Dim Said() As String = Turns(Math.Min(Turn, Turns.Length - 1)).Split(","c) : Turn += 1
+                                       Dim Chosen = Buttons.Where(Function(b) b IsNot Nothing AndAlso Said.Any(Function(a) b.Text.StartsWith(a))).FirstOrDefault
                                        If Chosen Is Nothing Then Chosen = Buttons.First(Function(b) b IsNot Nothing)
                                        Chosen.PerformClick()
                                    ElseIf OnForm IsNot Nothing AndAlso OnForm(f) Then
