@@ -43,19 +43,14 @@ Public Module Stock
         Db.CloseDB()
     End Function
 
-    ''' <summary>A control of a window, by name.</summary>
-    Public Function Find(Of T As Control)(ByVal Window As Form, ByVal Name As String) As T
-        Return DirectCast(Window.Controls.Find(Name, True)(0), T)
-    End Function
-
     ''' <summary>
     ''' Opens 商品入库 or 商品出库 by the main window's button (ProductInButton, ProductOutButton)
     ''' and lists one of each barcode by the barcode box and Enter.
     ''' </summary>
     Public Function Open(ByVal Main As CydeVik.MainManage, ByVal Opener As String, ByVal ParamArray Barcodes() As String) As Form
-        Find(Of Button)(Main, Opener).PerformClick()
+        MasterData.Find(Main, Opener).PerformClick()
         Dim Window As Form = If(Opener = "ProductInButton", CObj(CydeVik.My.Forms.ProductIn), CydeVik.My.Forms.ProductOut)
-        Dim Box = Find(Of TextBox)(Window, "ByBarcodeTextBox")
+        Dim Box = MasterData.Find(Window, "ByBarcodeTextBox")
         For Each Barcode In Barcodes
             Box.Text = Barcode
             Ui.Answering(Sub() Enter(Box))
@@ -66,7 +61,7 @@ Public Module Stock
     ''' <summary>Saves a list opened by Open, declining the printout, and closes the window.</summary>
     Public Sub SaveList(ByVal Main As CydeVik.MainManage, ByVal Opener As String, ByVal ParamArray Barcodes() As String)
         Dim Window = Open(Main, Opener, Barcodes)
-        Ui.Answering(Sub() Find(Of Button)(Window, If(Opener = "ProductInButton", "InSubmitButton", "OutSubmitButton")).PerformClick(), "OK;OK;No;Yes")
+        Ui.Answering(Sub() MasterData.Find(Window, If(Opener = "ProductInButton", "InSubmitButton", "OutSubmitButton")).PerformClick(), "OK;OK;No;Yes")
         Window.Close()
     End Sub
 
@@ -129,11 +124,11 @@ Public Module Stock
         Return Dialog(Of T)(Sub(d)
                                 Dim PriceBox = d.Controls.OfType(Of TextBox).First(Function(b) b.Name.StartsWith("Price"))
                                 Dim NumBox = d.Controls.OfType(Of TextBox).First(Function(b) b.Name.EndsWith("NumTextBox"))
-                                If Shown IsNot Nothing Then Shown.Add(Find(Of Label)(d, "NameLabel").Text & " " & PriceBox.Text & " " & NumBox.Text)
+                                If Shown IsNot Nothing Then Shown.Add(MasterData.Find(d, "NameLabel").Text & " " & PriceBox.Text & " " & NumBox.Text)
                                 If Price <> "" Then PriceBox.Text = Price
                                 NumBox.Text = Num
-                                Find(Of Button)(d, "SubmitButton").PerformClick()
-                                If d.Visible Then Find(Of Button)(d, "CancleButton").PerformClick()
+                                MasterData.Find(d, "SubmitButton").PerformClick()
+                                If d.Visible Then MasterData.Find(d, "CancleButton").PerformClick()
                             End Sub)
     End Function
 

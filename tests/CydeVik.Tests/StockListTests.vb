@@ -10,9 +10,9 @@ Public Class StockListTests
     <InlineData("ProductOutButton", "Out", "出", "O-", "SellerID", "3.0 3.0 3.5", "8|4")>
     Public Sub SavesTheListAndMovesTheStock(ByVal Opener As String, ByVal Table As String, ByVal Way As String, ByVal Number As String, ByVal Party As String, ByVal Prices As String, ByVal Stocks As String)
         Dim Form = Stock.Open(Main, Opener, "6901", "6901", "6902")
-        Ui.Answering(Sub() Stock.Find(Of Button)(Form, Table & "SubmitButton").PerformClick(), "OK;OK;No;Yes")
+        Ui.Answering(Sub() MasterData.Find(Form, Table & "SubmitButton").PerformClick(), "OK;OK;No;Yes")
         Assert.Equal({"确定" & Way & "库？！", Way & "库成功！", "是否打印" & Way & "库单？", "单号：" & Number & Now.ToString("yyyy") & "-00000001 " & Way & "库完成！" & vbLf & "是否清空当前" & Way & "库表商品并进行下一单？"}, Ui.Messages)
-        Assert.Equal(0, Stock.Find(Of DataGridView)(Form, "Product" & Table & "DataGridView").Rows.Count)
+        Assert.Equal(0, MasterData.Find(Form, "Product" & Table & "DataGridView").Rows.Count)
         Assert.Equal("1|1|1", Stock.Value("select ID||'|'||CreatorID||'|'||" & Party & " from Product" & Table & "List"))
         Assert.Equal(Prices, Stock.Value("select group_concat(" & Table & "Price,' ') from Product" & Table & " where Product" & Table & "ListID=1 and " & Table & "Num=1 and IsValid=1"))
         Assert.Equal(Stocks, StoreNum(Cola) & "|" & StoreNum(Sprite))
@@ -25,7 +25,7 @@ Public Class StockListTests
     Public Sub CountsTheChange(ByVal Opener As String, ByVal Paid As String, ByVal Expected As String)
         Dim Form = Stock.Open(Main, Opener, "6901", "6901", "6902")
         Dim Shown As New List(Of String)
-        Ui.Answering(Sub() If Opener = "ProductInButton" Then Stock.Press(Form, Keys.F6) Else Stock.Find(Of Button)(Form, "MoneyCountButton").PerformClick(),
+        Ui.Answering(Sub() If Opener = "ProductInButton" Then Stock.Press(Form, Keys.F6) Else MasterData.Find(Form, "MoneyCountButton").PerformClick(),
                      OnForm:=Stock.Dialog(Of CydeVik.MoneyCountForm)(Sub(d)
                                                                         d.InPutMoneyTextBox.Text = Paid
                                                                         Shown.AddRange({d.MoneyCountTextBox.Text, d.MoneyCountLabel.Text, d.InPutMoneyLabel.Text, d.MoneyResultTextBox.Text, d.MoneyResultLabel.Text})
@@ -39,8 +39,8 @@ Public Class StockListTests
     <InlineData("ProductOutButton", "Out", "出", Keys.F8, "8")>
     Public Sub KeysAndTheClosingGuard(ByVal Opener As String, ByVal Table As String, ByVal Way As String, ByVal SaveKey As Keys, ByVal ColaStock As String)
         Dim Form = Stock.Open(Main, Opener, "6901", "6901", "6902")
-        Dim Box = Stock.Find(Of TextBox)(Form, "ByBarcodeTextBox")
-        Dim Check = Stock.Find(Of CheckBox)(Form, "ByBarcodeCheckBox")
+        Dim Box = MasterData.Find(Form, "ByBarcodeTextBox")
+        Dim Check = MasterData.Find(Form, "ByBarcodeCheckBox")
         Box.Text = "69"
         Check.Checked = False
         Stock.Press(Form, Keys.F5)
@@ -49,7 +49,7 @@ Public Class StockListTests
         Ui.Answering(Sub() Form.Close(), "Cancel")
         Assert.True(Form.Visible)
         Ui.Answering(Sub() Stock.Press(Form, SaveKey), OnForm:=AddressOf Stock.NoPrint)
-        Assert.Equal(0, Stock.Find(Of DataGridView)(Form, "Product" & Table & "DataGridView").Rows.Count)
+        Assert.Equal(0, MasterData.Find(Form, "Product" & Table & "DataGridView").Rows.Count)
         Assert.Equal(ColaStock, StoreNum(Cola))
         Ui.Answering(Sub() Form.Close())
         Assert.False(Form.Visible)
