@@ -14,7 +14,6 @@ Public Class BusinessTests
 
     Public Sub New()
         Ui.Fresh()
-        CydeVik.Modcon.DatabaseConnect = False
         Dim Probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         Probe.Start()
         Port = CType(Probe.LocalEndpoint, Net.IPEndPoint).Port
