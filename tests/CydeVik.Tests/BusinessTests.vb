@@ -25,10 +25,17 @@ Public Class BusinessTests
         File.WriteAllText(Path.Combine(Ui.StartupFolder, "config.xml"), "<?xml version=""1.0""?><Config><SoftVersion>Business</SoftVersion><DatabaseAddress>127.0.0.1," & Port & "</DatabaseAddress><DatabaseName>ShopData</DatabaseName><DatabaseUser>sa</DatabaseUser><DatabasePassword></DatabasePassword><RegisterCode></RegisterCode><IsConfig>Yes</IsConfig></Config>")
     End Sub
 
+    ''' <summary>
+    ''' Disposes the open windows and the dialogs' default instances, which closing only hides, and
+    ''' stops the stand-in.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Dispose()
         Next
+        CydeVik.My.Forms.RegisterInfo = Nothing
+        CydeVik.My.Forms.DatabaseConfig = Nothing
+        CydeVik.My.Forms.ProductInManage = Nothing
         SqlClient.SqlConnection.ClearAllPools()
         Server.Kill()
         Server.WaitForExit()
