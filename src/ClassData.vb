@@ -208,8 +208,10 @@ Public Class ClassData
 
         mCommand = New OleDb.OleDbCommand(sSqlCommand, m_Connection, m_Connection.BeginTransaction)
         Try
-            ' With no rows, ExecuteScalar gives Nothing, and Result is Nothing.
-            Result = mCommand.ExecuteScalar()
+            ' With no rows, ExecuteScalar gives Nothing, and Result is Nothing; a database null
+            ' gives Nothing too.
+            Dim Value As Object = mCommand.ExecuteScalar()
+            Result = If(IsDBNull(Value), Nothing, Value)
             mCommand.Transaction.Commit()
 
             Return Result

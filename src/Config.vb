@@ -31,11 +31,15 @@ Public Class Config
                 MsgBox("操作成功!")
             Else
                 MsgBox("操作失败!")
+                data.CloseDB()
+                Exit Sub
             End If
-            ' CloseDB runs only when OpenDB succeeded, whatever the command returned.
             data.CloseDB()
+        Else
+            Exit Sub
         End If
-        ' Same qualification as on load, so the form's own CompanyName property is not assigned.
+        ' The settings in use change only once they are saved. Same qualification as on load, so
+        ' the form's own CompanyName property is not assigned.
         Modcon.CompanyName = CompanyNameTextBox.Text
         ContactName = ContactNameTextBox.Text
         Telephone = TelephoneTextBox.Text

@@ -67,6 +67,7 @@ Public Class DatabaseConfig
             Try
                 dbconn.Open()
                 MsgBox("连接成功！")
+                dbconn.Close()
 
             Catch ex As Exception
                 MsgBox("连接失败！")

@@ -115,7 +115,7 @@ Public Class Login
 
         UserRadioButton.Select()
 
-        DatabaseConfigButton.Visible = False
+        If DatabaseConnect Then DatabaseConfigButton.Visible = False
 
 
     End Sub
@@ -134,7 +134,10 @@ Public Class Login
                 Dim result As Integer
                 result = MsgBox("欢迎进入系统!", MsgBoxStyle.Information, "提示")
                 MainManage.Show()
-                Me.Finalize()
+                ' The sign-in window steps aside, and closes with the main window, which ends the
+                ' program.
+                AddHandler MainManage.FormClosed, Sub() Me.Close()
+                Me.Hide()
             End If
         End If
     End Sub

@@ -136,7 +136,7 @@ Public Class MainManage
     End Sub
 
     Private Sub ProductOutManageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductOutManageButton.Click
-        ProductOutManage.ShowDialog()
+        ProductOutManage.Show()
 
     End Sub
 
@@ -161,7 +161,7 @@ Public Class MainManage
     End Sub
 
     Private Sub ProductInManageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductInManageButton.Click
-        ProductInManage.ShowDialog()
+        ProductInManage.Show()
 
     End Sub
 
@@ -293,6 +293,10 @@ Public Class MainManage
 
         g.DrawRectangle(Rectanglepen, tabArea)
         g.DrawString(DirectCast(sender, TabControl).TabPages(e.Index).Text, Font1, Brush1, tabTextArea, sf)
+        Rectanglepen.Dispose()
+        Font1.Dispose()
+        Brush1.Dispose()
+        sf.Dispose()
     End Sub
 
     Private Sub TopMenuStrip_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles TopMenuStrip.ItemClicked
@@ -301,7 +305,7 @@ Public Class MainManage
 
     ''' <summary>
     ''' F1 to F3 work from any focused control because KeyPreview is set on the form. F3 opens
-    ''' ProductManage modal, while the menu and button open it modeless.
+    ''' ProductManage modeless, as the menu and button do.
     ''' </summary>
     Private Sub MainManage_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
         If e.KeyCode = Keys.F1 Then
@@ -309,7 +313,7 @@ Public Class MainManage
         ElseIf e.KeyCode = Keys.F2 Then
             ProductOut.Show()
         ElseIf e.KeyCode = Keys.F3 Then
-            ProductManage.ShowDialog()
+            ProductManage.Show()
         End If
 
     End Sub
@@ -344,7 +348,7 @@ Public Class MainManage
             SaveFileDialog1.InitialDirectory = strpath
             SaveFileDialog1.Filter = "bak files (*.bak)|*.bak"
             SaveFileDialog1.FilterIndex = 2
-            SaveFileDialog1.FileName = "ShopData" + Format(Now, "yyyyMMddhhmmss")
+            SaveFileDialog1.FileName = "ShopData" + Format(Now, "yyyyMMddHHmmss")
             SaveFileDialog1.RestoreDirectory = True
             SaveFileDialog1.Title = "保存"
             If (SaveFileDialog1.ShowDialog() = DialogResult.OK) Then
@@ -420,7 +424,7 @@ Public Class MainManage
                 SaveFileDialog1.InitialDirectory = strpath
                 SaveFileDialog1.Filter = "mdb files (*.mdb)|*.mdb|bak files (*.bak)|*.bak"
                 SaveFileDialog1.FilterIndex = 2
-                SaveFileDialog1.FileName = "ShopData" + Format(Now, "yyyyMMddhhmmss")
+                SaveFileDialog1.FileName = "ShopData" + Format(Now, "yyyyMMddHHmmss")
                 SaveFileDialog1.RestoreDirectory = True
                 SaveFileDialog1.Title = "保存"
                 If (SaveFileDialog1.ShowDialog() = DialogResult.OK) Then
@@ -484,8 +488,8 @@ Public Class MainManage
             Application.DoEvents()
 
             ' The three statements run in order on one connection. An exception in any of them
-            ' skips the remaining ones and Flag stays False. Only the ONLINE step returns the
-            ' database to use.
+            ' skips the remaining ones and Flag stays False; the Catch then sets the database
+            ' online again.
             Try
                 ' Restore needs sole use of the database. SET OFFLINE WITH ROLLBACK IMMEDIATE
                 ' rolls back other sessions' open transactions and disconnects them. ALTER
@@ -515,6 +519,9 @@ Public Class MainManage
 
                 Flag = True
             Catch ex As Exception
+                ' A failed step must not leave the database offline.
+                mycommand.CommandText = "ALTER DATABASE [" & Replace(DatabaseName, "]", "]]") & "] SET ONLINE WITH ROLLBACK IMMEDIATE"
+                If sqlcon.State = ConnectionState.Open Then mycommand.ExecuteNonQuery()
                 Throw New Exception("Error In ExecuteTransaction!!!(DataBaseClose)" & Chr(13) & Chr(10) & _
                         "Source:" & ex.Source.ToString & " Message:" & ex.Message.ToString)
             Finally
@@ -550,7 +557,7 @@ Public Class MainManage
                         ' The current mdb is copied to a time-stamped .bak in the program folder
                         ' before it is overwritten. This keeps the pre-restore state. The order of
                         ' these two copies matters.
-                        Dim filePath4bak As String = System.Windows.Forms.Application.StartupPath & "\" & "ShopData" + Format(Now, "yyyyMMddhhmmss") + ".bak"
+                        Dim filePath4bak As String = System.Windows.Forms.Application.StartupPath & "\" & "ShopData" + Format(Now, "yyyyMMddHHmmss") + ".bak"
                         FileCopy(filePath, filePath4bak)
                         FileCopy(OpenFileDialog1.FileName, filePath)
                         MsgBox("恢复完成，请重新启动程序！")

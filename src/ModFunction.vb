@@ -197,7 +197,9 @@ Module ModFunction
         Dim strTemp As String
         Dim i As Integer
         For i = 1 To Len(strUrl)
-            strTemp &= "%" & Left(Hex(Asc(Mid(strEncode, i, 1))), 2) & "%" & Right(Hex(Asc(Mid(strEncode, i, 1))), 2)
+            ' One byte for a single-byte character, two for a double-byte one (Asc is negative).
+            Dim Code As String = Hex(Asc(Mid(strEncode, i, 1)) And &HFFFF)
+            If Len(Code) <= 2 Then strTemp &= "%" & Right("0" & Code, 2) Else strTemp &= "%" & Left(Code, 2) & "%" & Right(Code, 2)
         Next i
         UrlEncode2 = strTemp
     End Function
@@ -216,7 +218,10 @@ Module ModFunction
         k = StrLen(CompanyDescribeString)
         Dim Page As Integer = Math.Ceiling(k / 80)
 
-        For m = 1 To Page
+        ' A line that ends before a double-width character holds less than 80, so the lines go on
+        ' while text is left, past Page.
+        Dim m As Integer = 1
+        Do While m <= Page Or j <= Len(CompanyDescribeString)
             strCount2 = ""
             strCount3 = ""
             For n = j To k
@@ -227,7 +232,8 @@ Module ModFunction
                 End If
             Next
             strResult = strResult + strCount3 + vbLf
-        Next
+            m = m + 1
+        Loop
         Return strResult
     End Function
     Public Function GetDgvToTable(ByVal dgv As DataGridView) As DataTable

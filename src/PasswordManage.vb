@@ -55,6 +55,8 @@ Public Class PasswordManage
                 MsgBox("SQL操作成功!")
             Else
                 MsgBox("SQL操作失败!")
+                ps.CloseDB()
+                Exit Sub
             End If
             ps.CloseDB()
             Me.OldPasswordTextBox.Text = ""

@@ -95,19 +95,20 @@ Public Class PrintForm5
             sw = New StreamWriter(fs, System.Text.Encoding.Default)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return False
         End Try
         Return True
     End Function
     ''' <summary>
-    ''' This needs an earlier OpenPort that set sw. OpenPort catches its own errors, so sw may still
-    ''' be Nothing here.
+    ''' This needs an earlier OpenPort that set sw. OpenPort catches its own errors and then returns
+    ''' False.
     ''' </summary>
     Public Sub printline(ByVal str As String)
         sw.WriteLine(str)
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         MsgBox("star Print")
-        Call OpenPort()
+        If Not OpenPort() Then Exit Sub
         MsgBox("s")
         printline(Chr(28) & "&")
         ' WriteLine adds its own line ending after the Chr(10), so each text line feeds twice.

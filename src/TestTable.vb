@@ -8,10 +8,10 @@ Imports System.IO
 ''' </summary>
 Public Class TestTable
     ''' <summary>
-    ''' Used only by Button2_Click to run CREATE DATABASE on the local default instance. Button1
-    ''' opens its own connection through ClassData.
+    ''' Used only by Button2_Click to run CREATE DATABASE on the local default instance, as the
+    ''' configured database user. Button1 opens its own connection through ClassData.
     ''' </summary>
-    Dim ConnectionString As String = "Data Source=.;Initial Catalog=;User Id=sa;Password=;"
+    Dim ConnectionString As String = "Data Source=.;Initial Catalog=;User Id=" & DatabaseUser & ";Password=" & DatabasePassword & ";"
     Dim reader As SqlDataReader = Nothing
     Dim conn As SqlConnection = Nothing
     Dim cmd As SqlCommand = Nothing
@@ -21,7 +21,7 @@ Public Class TestTable
         Dim [MyClass] As ClassData
 
         Dim PrivateCreate146 As String = "create   table  Manager(id  int identity(1,1) primary key ,ClassID Int default 0, UserName   varchar(50), UserPassWord   varchar(50),UserLevel Int default 0, LastLoginTime   DateTime,LastLoginIp varchar(20)) "
-        Dim PrivateCreate147 As String = "insert into Manager (ClassID,UserName,UserPassWord,UserLevel,LastLoginTime,LastLoginIp) values('0','admin','" & MD5("123", 16) & "',0,Now(),'127.0.0.1') "
+        Dim PrivateCreate147 As String = "insert into Manager (ClassID,UserName,UserPassWord,UserLevel,LastLoginTime,LastLoginIp) values('0','admin','" & MD5("123", 16) & "',0,getDate(),'127.0.0.1') "
         Dim PrivateCreate154 As String = "update Manager set UserPassWord='" & MD5("123", 16) & "' where id=1 "
         Dim PrivateCreate148 As String = "create   table  UserClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
         Dim PrivateCreate149 As String = "create   table  UserMain(ID  int identity(1,1) primary key,ClassID Int default 0,UserName Nvarchar(50),UserPassWord   varchar(50),UserLevel int default 0,MyName Nvarchar(50),Area Nvarchar(20),Telephone Nvarchar(20),Address Nvarchar(50),MyDescribe Nvarchar(100))"
@@ -113,6 +113,7 @@ Public Class TestTable
             ' Stops rather than reuse the folder, so files already in it are not touched by CREATE
             ' DATABASE.
             MsgBox("检测到目录(" & sqlDBPath & ") 存在！如目录下有数据库请直接附加！若无请先删除目录。")
+            conn.Close()
             Exit Sub
         End If
 
@@ -134,6 +135,7 @@ Public Class TestTable
         Catch err As SqlException
             MessageBox.Show(err.Message.ToString())
         End Try
+        conn.Close()
 
     End Sub
 End Class

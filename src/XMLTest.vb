@@ -13,17 +13,17 @@ Public Class XMLTest
         Dim strConfig As String = ""
 
         ' An existing file is kept as it is; the default settings, with IsConfig set to No, are
-        ' written only when the file is missing.
+        ' written only when the file is missing, their text escaped for XML.
         If File.Exists(strPathConfig) Then
         Else '创建文档 并配置文件头
             strConfig = strConfig & "<?xml version=""1.0""?>"
             strConfig = strConfig & Environment.NewLine & "<Config>"
             strConfig = strConfig & Environment.NewLine & "<SoftVersion>" & SoftVersion & "</SoftVersion>"
-            strConfig = strConfig & Environment.NewLine & "<DatabaseAddress>" & DatabaseAddress & "</DatabaseAddress>"
-            strConfig = strConfig & Environment.NewLine & "<DatabaseName>" & DatabaseName & "</DatabaseName>"
-            strConfig = strConfig & Environment.NewLine & "<DatabaseUser>" & DatabaseUser & "</DatabaseUser>"
-            strConfig = strConfig & Environment.NewLine & "<DatabasePassword>" & DatabasePassword & "</DatabasePassword>"
-            strConfig = strConfig & Environment.NewLine & "<RegisterCode>" & RegisterCode & "</RegisterCode>"
+            strConfig = strConfig & Environment.NewLine & "<DatabaseAddress>" & Security.SecurityElement.Escape(DatabaseAddress) & "</DatabaseAddress>"
+            strConfig = strConfig & Environment.NewLine & "<DatabaseName>" & Security.SecurityElement.Escape(DatabaseName) & "</DatabaseName>"
+            strConfig = strConfig & Environment.NewLine & "<DatabaseUser>" & Security.SecurityElement.Escape(DatabaseUser) & "</DatabaseUser>"
+            strConfig = strConfig & Environment.NewLine & "<DatabasePassword>" & Security.SecurityElement.Escape(DatabasePassword) & "</DatabasePassword>"
+            strConfig = strConfig & Environment.NewLine & "<RegisterCode>" & Security.SecurityElement.Escape(RegisterCode) & "</RegisterCode>"
             strConfig = strConfig & Environment.NewLine & "<IsConfig>" & "No" & "</IsConfig>"
             strConfig = strConfig & "</Config>"
 

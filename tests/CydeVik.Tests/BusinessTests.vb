@@ -157,6 +157,24 @@ Public Class BusinessTests
     End Sub
 
     <Fact>
+    Public Sub AFailedRestoreLeavesTheDatabaseOnline()
+        Dim Main = SignIn()
+        Dim Bak As String = Path.Combine(DataFolder, "Gone.bak")
+        File.WriteAllText(Bak, "")
+        Dim Choose = FileDialogs(Bak)
+        ' The file is gone once the dialog has taken it, so the restore itself fails.
+        Assert.Throws(Of Exception)(Sub() Ui.Answering(Sub() Press(Main.DataBaseRevertButton), OnForm:=Function(f)
+                                                                                                           If Not Choose(f) Then Return False
+                                                                                                           File.Delete(Bak)
+                                                                                                           Return True
+                                                                                                       End Function))
+        Dim Data As New CydeVik.ClassData
+        Assert.True(Data.OpenDB())
+        Assert.Equal("ZS8进销存管理系统", Data.ExecuteScalar("select CompanyName from Config where ID=1"))
+        Data.CloseDB()
+    End Sub
+
+    <Fact>
     Public Sub StockInIsSavedAndReadBackInTheRecords()
         Dim Main = SignIn()
         Dim Data As New CydeVik.ClassData
@@ -175,17 +193,13 @@ Public Class BusinessTests
         Assert.Equal({"确定入库？！", "入库成功！", "是否打印入库单？"}, Ui.Messages.Take(3))
         Assert.StartsWith("单号：I-" & Now.Year & "-00000001 入库完成！", Ui.Messages(3))
 
-        Dim Shown As DataTable = Nothing
-        Ui.Answering(Sub() Press(Main.ProductInManageButton), OnForm:=Function(f)
-                                                                                  Dim Records = TryCast(f, CydeVik.ProductInManage)
-                                                                                  If Records Is Nothing Then Return False
-                                                                                  Records.ByDateTimePicker1.Value = Today
-                                                                                  Records.ByDateTimePicker2.Value = Today.AddDays(1)
-                                                                                  Records.ShowButton.PerformClick()
-                                                                                  Shown = CType(Records.ProductInDataGridView.DataSource, DataView).ToTable()
-                                                                                  Records.Close()
-                                                                                  Return True
-                                                                              End Function)
+        Press(Main.ProductInManageButton)
+        Dim Records = CydeVik.My.Forms.ProductInManage
+        Records.ByDateTimePicker1.Value = Today
+        Records.ByDateTimePicker2.Value = Today.AddDays(1)
+        Records.ShowButton.PerformClick()
+        Dim Shown As DataTable = CType(Records.ProductInDataGridView.DataSource, DataView).ToTable()
+        Records.Close()
         Assert.Equal(1, Shown.Rows.Count)
         Assert.Equal("可乐", Shown.Rows(0)("产品名称"))
         Assert.Equal(1.0, Shown.Rows(0)("入库数量"))

@@ -25,6 +25,10 @@ Public Class LoginTests
         Assert.Equal("主面板-ZS8进销存管理系统-ZS8进销存管理软件", Main.Text)
         Ui.Pump(1000)
         Assert.Equal("http://www.drameza.example/Index.html?source=ZS8%bd%f8%cf%fa%b4%e6%b9%dc%c0%ed%cf%b5%cd%b3", IO.File.ReadAllText(Log).Trim)
+        Dim Login = CydeVik.My.Forms.Login
+        Assert.False(Login.Visible)
+        Ui.Answering(Sub() Main.Close(), "No,否")
+        Assert.True(Login.IsDisposed)
     End Sub
 
     <Fact>
@@ -61,6 +65,21 @@ Public Class LoginTests
         Login.ResetButton.PerformClick()
         Assert.Equal("", Login.TextBox1.Text & Login.TextBox2.Text)
         Assert.Empty(Application.OpenForms.OfType(Of CydeVik.MainManage))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsWithMarkupAreWrittenAsTheyAre()
+        CydeVik.Modcon.DatabasePassword = "a&b<c"
+        Try
+            Ui.Answering(Sub() CydeVik.My.Forms.XMLTest.Show())
+            Ui.Answering(Sub() CydeVik.My.Forms.XMLTest.Button1.PerformClick())
+        Finally
+            CydeVik.Modcon.DatabasePassword = ""
+        End Try
+        Assert.Equal({"success", CydeVik.Modcon.DatabaseAddress}, Ui.Messages)
+        Dim Config As New Xml.XmlDocument
+        Config.Load(IO.Path.Combine(Ui.StartupFolder, "config.xml"))
+        Assert.Equal("a&b<c", Config.SelectSingleNode("Config/DatabasePassword").InnerText)
     End Sub
 
     <Fact>

@@ -189,4 +189,13 @@ Public Class PrintTests
         Assert.Contains("ID ProductID OutPrice OutNum ProductOutListID RecordTime IsValid MyDescribe", Page)
         Assert.Matches("1 1 3.5 2 7 \d{4}/\d{1,2}/\d{1,2} \d{1,2}:\d{2}:\d{2} 1 赠品", Page)
     End Sub
+
+    <Fact>
+    Public Sub PortPrintStopsWhenThePortDoesNotOpen()
+        Dim Form = CydeVik.My.Forms.PrintForm5
+        Ui.Answering(Sub() Form.Show())
+        Ui.Answering(Sub() Form.Button1.PerformClick())
+        Assert.Equal(2, Ui.Messages.Count)
+        Assert.Equal("star Print", Ui.Messages(0))
+    End Sub
 End Class

@@ -124,6 +124,9 @@ Public Class SystemWindowsTests
         Assert.Equal({"新密码与确认密码不一致！"}, Ui.Messages)
         ChangePassword(Main, "123", "4'56", "4'56")
         Assert.Equal({"不要包含单引号!"}, Ui.Messages)
+        MasterData.Seed("create trigger KeepPassword before update on Manager begin select raise(abort, 'kept'); end")
+        ChangePassword(Main, "123", "456", "456")
+        Assert.Equal("SQL操作失败!", Ui.Messages.Last)
         Assert.Equal(CydeVik.ModFunction.MD5("123", 16), Db("select UserPassWord from Manager where ID=1"))
         Assert.Contains("<IsConfig>No</IsConfig>", IO.File.ReadAllText(IO.Path.Combine(Ui.StartupFolder, "config.xml")))
     End Sub
@@ -222,6 +225,21 @@ Public Class SystemWindowsTests
         Ui.Answering(Sub() Main.Close(), "OK,No,确定,否")
         Assert.Equal({"入库表中还有商品，请问是否确定关闭？", "入库表中还有商品，请问是否确定关闭？", "退出前是否进行数据库备份？点击 否(N) 可直接退出。"}, Ui.Messages)
         Assert.True(Main.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub StockWindowsOpenedAgainByButtonOrKeyStayOneWindow()
+        Dim Main = Ui.SignIn("admin", "123")
+        Main.MainTabControl.SelectedTab = Main.ProductTabPage
+        Ui.Answering(Sub()
+                         Main.ProductInManageToolStripMenuItem.PerformClick()
+                         Main.ProductInManageButton.PerformClick()
+                         Main.ProductOutManageToolStripMenuItem.PerformClick()
+                         Main.ProductOutManageButton.PerformClick()
+                         Main.ProductManageButton.PerformClick()
+                         GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {New KeyEventArgs(Keys.F3)})
+                     End Sub)
+        Assert.Equal(3, Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible AndAlso (TypeOf f Is CydeVik.ProductInManage Or TypeOf f Is CydeVik.ProductOutManage Or TypeOf f Is CydeVik.ProductManage)))
     End Sub
 
     ''' <summary>What the main window offers: the names of its tabs, its menu items and the buttons a user sees on each tab.</summary>

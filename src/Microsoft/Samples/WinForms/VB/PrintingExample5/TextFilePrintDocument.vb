@@ -30,6 +30,11 @@ Public Class TextFilePrintDocument
 		printFont = New Font("Arial", 10)
 	End Sub
 
+	Protected Overrides Sub OnEndPrint(ByVal ev As System.Drawing.Printing.PrintEventArgs)
+		MyBase.OnEndPrint(ev)
+		printFont.Dispose()
+	End Sub
+
 	' Assumptions:  No page-level indentation, top-down printing, simple
 	' printing.
 	Protected Overrides Sub OnPrintPage(ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
@@ -56,7 +61,7 @@ Public Class TextFilePrintDocument
 			End If
 		End While
 		'If we have more lines then print another page
-		If Not line Is Nothing Then
+		If streamToPrint.Peek() >= 0 Then
 			ev.HasMorePages = True
 		Else
 			ev.HasMorePages = False
