@@ -17,7 +17,7 @@ Partial Public Class ProductManage
         ExcelButton.Enabled = RoleCheck(UserLevel, "ProductManage")
         CountTotalPriceButton.Enabled = RoleCheck(UserLevel, "ProductManage")
         ' With no blank new row in the grid, CurrentRow cannot be the empty placeholder row when
-        ' Delete reads it.
+        ' a row click reads it.
         ProductDataGridView.AllowUserToAddRows = False
 
         '以上控件的初始化
@@ -361,10 +361,7 @@ Partial Public Class ProductManage
 
         '正常情况
         Dim sqlStr As String = ""
-        ' Cells(0) is the 产品ID column only because A.ID comes first in the grid query; reordering
-        ' that select list would make this read a different column. The ID comes from the grid's
-        ' current row, not from IDTextBox.
-        sqlStr = "Delete From ProductMain where ID=" & InNumFormat(ProductDataGridView.CurrentRow.Cells(0).Value.ToString) & " "
+        sqlStr = "Delete From ProductMain where ID=" & InNumFormat(IDTextBox.Text) & " "
         Dim Kfclass As New ClassData
         If Kfclass.OpenDB = True Then
             If Kfclass.ExecuteCommand(sqlStr) Then

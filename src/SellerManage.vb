@@ -224,9 +224,7 @@ Public Class SellerManage
             Exit Sub
         End If
         Dim StrSql As String
-        ' The deleted ID is taken from the grid's current row. IDTextBox only confirms that a row
-        ' was clicked.
-        StrSql = "Delete From SellerMain where ID=" & InNumFormat(SellerDataGridView.CurrentRow.Cells(0).Value.ToString) & " "
+        StrSql = "Delete From SellerMain where ID=" & InNumFormat(Val(IDTextBox.Text)) & " "
         Dim TClassData As New ClassData
         If TClassData.OpenDB Then
             If TClassData.ExecuteCommand(StrSql) = True Then

@@ -224,9 +224,7 @@ Public Class SupplierManage
             MsgBox("请选择一个供应商！")
             Return
         End If
-        ' The ID is taken from the grid's current row. IDTextBox only decides whether a supplier
-        ' has been chosen.
-        Dim Sql_Str As String = "Delete From SupplierMain where ID=" & InNumFormat(SupplierDataGridView.CurrentRow.Cells(0).Value.ToString()) & " "
+        Dim Sql_Str As String = "Delete From SupplierMain where ID=" & InNumFormat(Val(IDTextBox.Text)) & " "
         Dim obj As New ClassData    '新对象，确认关闭
         If obj.OpenDB() = True Then
             If obj.ExecuteCommand(Sql_Str) Then

@@ -238,7 +238,7 @@ Public Class UserManage
             Exit Sub
         End If
         Dim Str As String
-        Str = "Delete From UserMain where ID=" & InNumFormat(UserDataGridView.CurrentRow.Cells(0).Value.ToString()) & " "
+        Str = "Delete From UserMain where ID=" & InNumFormat(Val(IDTextBox.Text)) & " "
         Dim obj As ClassData
         obj = New ClassData
         If obj.OpenDB Then

@@ -53,6 +53,7 @@ Public Class PartyWindowTests
                 Seen.Add(Find(w, "IDTextBox").Text & "/" & Chooser.Text & "/" & Find(w, "NameTextBox").Text & "/" & Find(w, "TelephoneTextBox").Text)
                 MasterData.Change(w, Grid, 1, "NameTextBox", "王记二店")
                 MasterData.ClickRow(Grid, 0)
+                Tree.SelectedNode = Tree.Nodes(0)
                 Find(w, "DeleteButton").PerformClick()
             End Sub)
         Dim Shipped As String = If(IsUser, "无名用户", "无名" & Kind)

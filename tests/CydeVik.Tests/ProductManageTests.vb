@@ -81,6 +81,7 @@ Public Class ProductManageTests
                 w.IsValidCheckBox.Checked = False
                 w.SubmitButton.PerformClick()
                 MasterData.ClickRow(w.ProductDataGridView, 0)
+                w.ClassTreeView.SelectedNode = w.ClassTreeView.Nodes(0).Nodes(0)
                 w.DeleteButton.PerformClick()
             End Sub)
         Assert.Equal({"确定提交该数据？！", "操作成功!", "确定提交该数据？！", "操作成功!", "确定删除该数据？注意！", "删除成功!"}, Ui.Messages)
