@@ -82,6 +82,7 @@ Partial Public Class ProductManage
             ' Column 0 of every grid query is the product ID, and the row click reads it from
             ' Cells(0). Keep A.ID first in any select that feeds this grid.
             ProductDataGridView.DataSource = MyDs.Tables("Product").DefaultView
+            MyObj.CloseDB()
         End If
 
     End Sub

@@ -60,6 +60,7 @@ Public Class SellerManage
             ' not included.
             DS = MyClassData.GetDateSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "Seller")
             SellerDataGridView.DataSource = DS.Tables("Seller").DefaultView
+            MyClassData.CloseDB()
         End If
     End Sub
 
@@ -267,6 +268,7 @@ Public Class SellerManage
             ' "显示有效" view.
             DS = MyClassData.GetDateSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID ", "Seller")
             SellerDataGridView.DataSource = DS.Tables("Seller").DefaultView
+            MyClassData.CloseDB()
         End If
     End Sub
 
@@ -278,6 +280,7 @@ Public Class SellerManage
             ' The left join also lists sellers whose class is missing, with an empty 类别 column.
             DS = MyClassData.GetDateSet("select distinct A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A left join SellerClass B On A.ClassID=B.ClassID ", "Seller") '加入Distinct命令后可以确保不出现重复值
             SellerDataGridView.DataSource = DS.Tables("Seller").DefaultView
+            MyClassData.CloseDB()
         End If
     End Sub
 

@@ -66,6 +66,7 @@ Public Class SupplierManage
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID " _
             & "And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag) & "", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
+            obj.CloseDB()
         End If
     End Sub
     '加载修改分类下拉菜单
@@ -268,6 +269,7 @@ Public Class SupplierManage
             myRecordset = obj.GetDateSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID ", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
@@ -283,6 +285,7 @@ Public Class SupplierManage
             myRecordset = obj.GetDateSet("select distinct A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A left join SupplierClass B On A.ClassID=B.ClassID ", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 

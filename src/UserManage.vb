@@ -56,6 +56,7 @@ Public Class UserManage
             Dim ProductDataSet As DataSet
             ProductDataSet = obj.GetDateSet("select A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "User")
             UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
@@ -284,6 +285,7 @@ Public Class UserManage
             Dim ProductDataSet As DataSet
             ProductDataSet = obj.GetDateSet("select  A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID ", "User")
             UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
@@ -294,6 +296,7 @@ Public Class UserManage
             Dim ProductDataSet As DataSet
             ProductDataSet = obj.GetDateSet("select distinct A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A left join UserClass B On A.ClassID=B.ClassID ", "User")
             UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
