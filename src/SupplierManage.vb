@@ -66,6 +66,7 @@ Public Class SupplierManage
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID " _
             & "And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag) & "", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
+            obj.CloseDB()
         End If
     End Sub
     '加载修改分类下拉菜单
@@ -224,9 +225,7 @@ Public Class SupplierManage
             MsgBox("请选择一个供应商！")
             Return
         End If
-        ' The ID is taken from the grid's current row. IDTextBox only decides whether a supplier
-        ' has been chosen.
-        Dim Sql_Str As String = "Delete From SupplierMain where ID=" & InNumFormat(SupplierDataGridView.CurrentRow.Cells(0).Value.ToString()) & " "
+        Dim Sql_Str As String = "Delete From SupplierMain where ID=" & InNumFormat(Val(IDTextBox.Text)) & " "
         Dim obj As New ClassData    '新对象，确认关闭
         If obj.OpenDB() = True Then
             If obj.ExecuteCommand(Sql_Str) Then
@@ -270,6 +269,7 @@ Public Class SupplierManage
             myRecordset = obj.GetDateSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID ", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
@@ -285,6 +285,7 @@ Public Class SupplierManage
             myRecordset = obj.GetDateSet("select distinct A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A left join SupplierClass B On A.ClassID=B.ClassID ", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
