@@ -449,7 +449,7 @@ MiarcCode:
             If MyDataReader.Read Then
                 ProductAccessPrice = CDbl(MyDataReader("进货价"))
                 If ProductAccessPrice <= 0 Then
-                    If MessageBox.Show("该商品价格不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then Exit Sub
+                    If MessageBox.Show("该商品价格不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then MyDataReader.Close() : TClass.CloseDB() : Exit Sub
                 End If
                 Dim DataRow As New DataGridViewRow
                 DataRow.CreateCells(ProductInDataGridView)
@@ -463,13 +463,15 @@ MiarcCode:
                 DataRow.Cells(6).Value = MyDataReader("单位")
                 DataRow.Cells(8).Value = MyDataReader("条形码")
                 If LoadMyDescribeCheckBox.Checked = True Then
-                    DataRow.Cells(9).Value = Mid(CStr(MyDataReader("产品描述")), 1, 30) & " "
+                    DataRow.Cells(9).Value = Mid(MyDataReader("产品描述").ToString, 1, 30) & " "
                 Else
                     DataRow.Cells(9).Value = " "
                 End If
                 ProductInDataGridView.Rows.Add(DataRow)
             Else
                 MsgBox("该产品不存在！")
+                MyDataReader.Close()
+                TClass.CloseDB()
                 Exit Sub
             End If
             ' Clearing the box fires TextChanged again, which refills the product grid with the

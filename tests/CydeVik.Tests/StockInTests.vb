@@ -26,6 +26,15 @@ Public Class StockInTests
         Assert.Empty(Ui.Messages)
     End Sub
 
+    ''' <summary>With its box checked, a scanned product's description goes to the remark; 雪碧 has none.</summary>
+    <Fact>
+    Public Sub ScansTheDescriptionIntoTheRemark()
+        Stock.Execute("update ProductMain set MyDescribe=null where ID=?", Sprite)
+        CydeVik.My.Forms.ProductIn.LoadMyDescribeCheckBox.Checked = True
+        Dim Form As CydeVik.ProductIn = Stock.Open(Main, "ProductInButton", "6901", "6902")
+        Assert.Equal("6901描述  6902 ", Stock.Shown(Form.ProductInDataGridView, "Barcode", "MyDescribe"))
+    End Sub
+
     <Fact>
     Public Sub ListNumbersFollowTheStoredList()
         Dim Form = OpenWithTwoLines()
