@@ -397,7 +397,7 @@ MiarcCode:
 
     Private Sub InSubmitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InSubmitButton.Click
         If MessageBox.Show("确定入库？！", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then Exit Sub
-        If ProductInDataGridView.Columns.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
+        If ProductInDataGridView.Rows.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
         If ProductInDatabase() Then MsgBox("入库成功！") Else MsgBox("入库失败！") : Exit Sub
         If (MessageBox.Show("是否打印入库单？", "注意", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.Yes) Then
             ProductListPrint()
@@ -412,7 +412,7 @@ MiarcCode:
     End Sub
 
     Private Sub ExcelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
+        If ProductInDataGridView.Rows.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
         ProductListExcel()
     End Sub
 
@@ -485,7 +485,7 @@ MiarcCode:
     End Sub
 
     Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
+        If ProductInDataGridView.Rows.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
         If (MessageBox.Show("是否打印入库单？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.OK) Then
             ProductListPrint()
         End If

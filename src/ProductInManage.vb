@@ -457,7 +457,7 @@ Public Class ProductInManage
     End Sub
     '导出EXCEL
     Private Sub ExcelButton_Click(sender As Object, e As EventArgs) Handles ExcelButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then
+        If ProductInDataGridView.Rows.Count <= 0 Then
             MsgBox("当前没有商品！")
             Exit Sub
         End If
@@ -465,7 +465,7 @@ Public Class ProductInManage
     End Sub
     '打印
     Private Sub PrintButton_Click(sender As Object, e As EventArgs) Handles PrintButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then
+        If ProductInDataGridView.Rows.Count <= 0 Then
             MsgBox("当前没有入库的商品！")
             Exit Sub
         End If
