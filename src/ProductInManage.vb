@@ -156,6 +156,7 @@ Public Class ProductInManage
         If ZObj.OpenDB() Then
             TDataSet = ZObj.GetDateSet(sql, "ProductIn")
             ProductInDataGridView.DataSource = TDataSet.Tables("ProductIn").DefaultView
+            ZObj.CloseDB()
         End If
         Call ProductCount()
     End Sub
@@ -200,6 +201,7 @@ Public Class ProductInManage
             rows = ProductInDataGridView.Rows.Count
             If rows <= 0 Then
                 MsgBox("当前没有要处理的商品！")
+                Obj.CloseDB()
                 Exit Sub
             End If
             Dim CountNum As Double = 0
