@@ -613,7 +613,7 @@ MiarcCode:
         End With
 
         TStr = vbLf & Modcon.CompanyName & "入库单" & vbLf
-        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         TStr = TStr & "供应商：_____ 联系人：_____ 客户电话：_____ 地址：__________" & vbLf
 
         ' The supplier block is replaced only when the chosen supplier is found; otherwise the
@@ -629,7 +629,7 @@ MiarcCode:
                     MyDataReader = TClass.GetDataReader(StrSql)
                     If MyDataReader.Read Then
                         TStr = vbLf & Modcon.CompanyName & "入库单" & vbLf
-                        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+                        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         TStr = TStr & "供应商：" & MyDataReader("MyName").ToString & " 联系人：" & MyDataReader("ContactName").ToString & " 电话：" & MyDataReader("Telephone").ToString & " 客户地址：" & MyDataReader("Address").ToString & vbLf
                     End If
                     TClass.CloseDB()
@@ -729,7 +729,7 @@ MiarcCode:
         TileStr = Modcon.CompanyName & "入库单"
 
         TitleRowNum1 = 2
-        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         TitleStr1 = TitleStr1 & "    供应商：________ 联系人：_____ 客户电话：________ 地址：_____________________ " & vbLf
         TitleRowNum2 = 2
         If SupplierComboBox.SelectedIndex <> -1 Then
@@ -742,7 +742,7 @@ MiarcCode:
                     MyDataReader = TClass.GetDataReader(StrSql)
                     If MyDataReader.Read Then
                         TileStr = Modcon.CompanyName & "入库单"
-                        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+                        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         TitleStr1 = TitleStr1 & "    供应商：" & MyDataReader("MyName").ToString & " 联系人：" & MyDataReader("ContactName").ToString & " 客户电话：" & MyDataReader("Telephone").ToString & " 地址：" & MyDataReader("Address").ToString & vbLf
                     End If
                     TClass.CloseDB()

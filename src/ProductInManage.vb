@@ -345,7 +345,7 @@ Public Class ProductInManage
 
         sql = "I-" & Now.ToString("yyyy") & "-________"
         TitleString = Chr(10) & Modcon.CompanyName & "入库单" & Chr(10)
-        TitleString = TitleString & "单号：" & sql & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & Chr(10)
+        TitleString = TitleString & "单号：" & sql & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & Chr(10)
         TitleString = TitleString & "供应商：_____ 联系人：_____ 客户电话：_____ 地址：__________" & Chr(10)
         m_Xls.Cells(nowrow, 1) = TitleString
         nowrow = nowrow + 1
@@ -400,7 +400,7 @@ Public Class ProductInManage
         Dim LeftString_Head As String = ""
         Dim LeftString_HeadRows As Integer = 0
         Dim LeftString_HeadRowSpace As Integer = 2
-        Dim LeftString As String = "    单号：" & ListID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & Chr(10)
+        Dim LeftString As String = "    单号：" & ListID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & Chr(10)
         LeftString = LeftString & "    供应商：________ 联系人：_____ 客户电话：________ 地址：_____________________ " & Chr(10)
         Dim LeftStringRows As Integer = 2
         Dim LeftStringRowSpace As Integer = 0
