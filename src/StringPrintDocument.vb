@@ -107,7 +107,6 @@ Public Class StringPrintDocument
         Dim ColLeft As StringFormat = New StringFormat()
         ColLeft.LineAlignment = StringAlignment.Center
         ColLeft.FormatFlags = StringFormatFlags.LineLimit
-        ColLeft.FormatFlags = StringFormatFlags.DirectionRightToLeft
         ColLeft.Alignment = StringAlignment.Near
         ' 中对齐
         Dim ColCenter As StringFormat = New StringFormat()
@@ -243,6 +242,7 @@ Public Class StringPrintDocument
         ' 在这里输出数据行
 
         For Rows = 0 To PrintDataGridView.Rows.Count - 1
+            TableFont.Dispose()
             ' Every third row (3, 6, 9, ...) is set in bold italic to help the eye follow long
             ' tables.
             If ((Rows + 1) Mod 3 = 0) Then
@@ -361,6 +361,7 @@ Public Class StringPrintDocument
                 ev.Graphics.DrawString(PrintDataGridView.Rows(Rows).Cells("备注").Value.ToString, TableFont, DrawBrush, PrintRect, ColRight)
             End If
             ev.Graphics.DrawRectangle(rectanglePen, PrintRect)
+            PrintFont.Dispose()
             PrintFont = New Font("宋体", 8)
             PrintRect.X = PrintRect.X + X_unit * 8
             PrintRect.Y = CurrentLine
@@ -437,6 +438,8 @@ a:      ' 定位第一个结尾位置
 ' Every row is drawn in this single call, and HasMorePages is always False, so PrintPage is raised
 ' once per print job.
 aa:     ev.HasMorePages = False
+        rectanglePen.Dispose() : newFont.Dispose()
+        ColRight.Dispose() : ColLeft.Dispose() : ColCenter.Dispose() : ClinCenter.Dispose() : firstClinCenter.Dispose()
     End Sub 'OnPrintPage
 
 End Class 'StringPrintDocument
