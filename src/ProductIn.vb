@@ -397,7 +397,7 @@ MiarcCode:
 
     Private Sub InSubmitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InSubmitButton.Click
         If MessageBox.Show("确定入库？！", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then Exit Sub
-        If ProductInDataGridView.Columns.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
+        If ProductInDataGridView.Rows.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
         If ProductInDatabase() Then MsgBox("入库成功！") Else MsgBox("入库失败！") : Exit Sub
         If (MessageBox.Show("是否打印入库单？", "注意", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.Yes) Then
             ProductListPrint()
@@ -412,7 +412,7 @@ MiarcCode:
     End Sub
 
     Private Sub ExcelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
+        If ProductInDataGridView.Rows.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
         ProductListExcel()
     End Sub
 
@@ -449,7 +449,7 @@ MiarcCode:
             If MyDataReader.Read Then
                 ProductAccessPrice = CDbl(MyDataReader("进货价"))
                 If ProductAccessPrice <= 0 Then
-                    If MessageBox.Show("该商品价格不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then Exit Sub
+                    If MessageBox.Show("该商品价格不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then MyDataReader.Close() : TClass.CloseDB() : Exit Sub
                 End If
                 Dim DataRow As New DataGridViewRow
                 DataRow.CreateCells(ProductInDataGridView)
@@ -463,13 +463,15 @@ MiarcCode:
                 DataRow.Cells(6).Value = MyDataReader("单位")
                 DataRow.Cells(8).Value = MyDataReader("条形码")
                 If LoadMyDescribeCheckBox.Checked = True Then
-                    DataRow.Cells(9).Value = Mid(CStr(MyDataReader("产品描述")), 1, 30) & " "
+                    DataRow.Cells(9).Value = Mid(MyDataReader("产品描述").ToString, 1, 30) & " "
                 Else
                     DataRow.Cells(9).Value = " "
                 End If
                 ProductInDataGridView.Rows.Add(DataRow)
             Else
                 MsgBox("该产品不存在！")
+                MyDataReader.Close()
+                TClass.CloseDB()
                 Exit Sub
             End If
             ' Clearing the box fires TextChanged again, which refills the product grid with the
@@ -483,7 +485,7 @@ MiarcCode:
     End Sub
 
     Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
+        If ProductInDataGridView.Rows.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
         If (MessageBox.Show("是否打印入库单？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.OK) Then
             ProductListPrint()
         End If
@@ -611,7 +613,7 @@ MiarcCode:
         End With
 
         TStr = vbLf & Modcon.CompanyName & "入库单" & vbLf
-        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         TStr = TStr & "供应商：_____ 联系人：_____ 客户电话：_____ 地址：__________" & vbLf
 
         ' The supplier block is replaced only when the chosen supplier is found; otherwise the
@@ -627,7 +629,7 @@ MiarcCode:
                     MyDataReader = TClass.GetDataReader(StrSql)
                     If MyDataReader.Read Then
                         TStr = vbLf & Modcon.CompanyName & "入库单" & vbLf
-                        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+                        TStr = TStr & "单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         TStr = TStr & "供应商：" & MyDataReader("MyName").ToString & " 联系人：" & MyDataReader("ContactName").ToString & " 电话：" & MyDataReader("Telephone").ToString & " 客户地址：" & MyDataReader("Address").ToString & vbLf
                     End If
                     TClass.CloseDB()
@@ -727,7 +729,7 @@ MiarcCode:
         TileStr = Modcon.CompanyName & "入库单"
 
         TitleRowNum1 = 2
-        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         TitleStr1 = TitleStr1 & "    供应商：________ 联系人：_____ 客户电话：________ 地址：_____________________ " & vbLf
         TitleRowNum2 = 2
         If SupplierComboBox.SelectedIndex <> -1 Then
@@ -740,7 +742,7 @@ MiarcCode:
                     MyDataReader = TClass.GetDataReader(StrSql)
                     If MyDataReader.Read Then
                         TileStr = Modcon.CompanyName & "入库单"
-                        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+                        TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         TitleStr1 = TitleStr1 & "    供应商：" & MyDataReader("MyName").ToString & " 联系人：" & MyDataReader("ContactName").ToString & " 客户电话：" & MyDataReader("Telephone").ToString & " 地址：" & MyDataReader("Address").ToString & vbLf
                     End If
                     TClass.CloseDB()

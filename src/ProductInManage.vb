@@ -156,6 +156,7 @@ Public Class ProductInManage
         If ZObj.OpenDB() Then
             TDataSet = ZObj.GetDateSet(sql, "ProductIn")
             ProductInDataGridView.DataSource = TDataSet.Tables("ProductIn").DefaultView
+            ZObj.CloseDB()
         End If
         Call ProductCount()
     End Sub
@@ -200,6 +201,7 @@ Public Class ProductInManage
             rows = ProductInDataGridView.Rows.Count
             If rows <= 0 Then
                 MsgBox("当前没有要处理的商品！")
+                Obj.CloseDB()
                 Exit Sub
             End If
             Dim CountNum As Double = 0
@@ -343,7 +345,7 @@ Public Class ProductInManage
 
         sql = "I-" & Now.ToString("yyyy") & "-________"
         TitleString = Chr(10) & Modcon.CompanyName & "入库单" & Chr(10)
-        TitleString = TitleString & "单号：" & sql & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & Chr(10)
+        TitleString = TitleString & "单号：" & sql & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & Chr(10)
         TitleString = TitleString & "供应商：_____ 联系人：_____ 客户电话：_____ 地址：__________" & Chr(10)
         m_Xls.Cells(nowrow, 1) = TitleString
         nowrow = nowrow + 1
@@ -398,7 +400,7 @@ Public Class ProductInManage
         Dim LeftString_Head As String = ""
         Dim LeftString_HeadRows As Integer = 0
         Dim LeftString_HeadRowSpace As Integer = 2
-        Dim LeftString As String = "    单号：" & ListID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & Chr(10)
+        Dim LeftString As String = "    单号：" & ListID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & Chr(10)
         LeftString = LeftString & "    供应商：________ 联系人：_____ 客户电话：________ 地址：_____________________ " & Chr(10)
         Dim LeftStringRows As Integer = 2
         Dim LeftStringRowSpace As Integer = 0
@@ -457,7 +459,7 @@ Public Class ProductInManage
     End Sub
     '导出EXCEL
     Private Sub ExcelButton_Click(sender As Object, e As EventArgs) Handles ExcelButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then
+        If ProductInDataGridView.Rows.Count <= 0 Then
             MsgBox("当前没有商品！")
             Exit Sub
         End If
@@ -465,7 +467,7 @@ Public Class ProductInManage
     End Sub
     '打印
     Private Sub PrintButton_Click(sender As Object, e As EventArgs) Handles PrintButton.Click
-        If ProductInDataGridView.Columns.Count <= 0 Then
+        If ProductInDataGridView.Rows.Count <= 0 Then
             MsgBox("当前没有入库的商品！")
             Exit Sub
         End If
