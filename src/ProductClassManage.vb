@@ -299,6 +299,7 @@ Public Class ProductClassManage
             ' Picking another node disables submit, so values loaded from the new node cannot be
             ' submitted by accident in the old mode.
             Me.ClassSubmitButton.Enabled = False
+            tempClassData.CloseDB()
         End If
     End Sub
 

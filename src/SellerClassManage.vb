@@ -254,6 +254,7 @@ Public Class SellerClassManage
             ' This value is the parent used by submit when the box is unticked.
             ParentIDTextBox.Text = DS.Rows(0).Item("ParentID").ToString
             ClassSubmitButton.Enabled = False
+            Cdo.CloseDB()
         End If
     End Sub
     Private Sub InOrderTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles InOrderTextBox.KeyPress

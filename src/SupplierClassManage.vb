@@ -259,6 +259,7 @@ Public Class SupplierClassManage
             ClassDescribeTextBox.Text = MyTable.Rows(0)("ClassDescribe").ToString
             ParentIDTextBox.Text = MyTable.Rows(0)("ParentID").ToString
             ClassSubmitButton.Enabled = False
+            myobj.CloseDB()
         End If
     End Sub
     Private Sub InOrderTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles InOrderTextBox.KeyPress

@@ -302,6 +302,7 @@ Public Class UserClassManage
             ClassDescribeTextBox.Text = DataSet.Rows(0).Item("ClassDescribe").ToString()
             ' Selecting a node only fills the fields; submitting still needs Add or Edit.
             ClassSubmitButton.Enabled = False
+            Sclass.CloseDB()
 
         End If
     End Sub
