@@ -92,7 +92,7 @@ End Module
 
 ''' <summary>
 ''' Jobs 13-16: the four class windows, each with its tree, add, edit through the parent chooser
-''' and delete; then the rule that a class can't move below itself.
+''' and delete, which takes the subclasses too; then the rule that a class can't move below itself.
 ''' </summary>
 Public Class ClassWindowTests
     Public Sub New()
@@ -133,12 +133,12 @@ Public Class ClassWindowTests
                 MoveUnder(w, Nodes(2), "┣茶")
                 MoveUnder(w, Nodes(1), "┣饮料")
                 Tree = MasterData.TreeText(Find(w, "ClassTreeView"))
-                Find(w, "ClassTreeView").SelectedNode = Nodes(0).Nodes(0).Nodes(0)
+                Find(w, "ClassTreeView").SelectedNode = Nodes(0).Nodes(0)
                 Find(w, "DeleteButton").PerformClick()
-                Assert.Equal("饮料|  茶", MasterData.TreeText(Find(w, "ClassTreeView")))
+                Assert.Equal("饮料", MasterData.TreeText(Find(w, "ClassTreeView")))
             End Sub)
         Assert.Equal("饮料|  茶|    绿茶", Tree)
-        Assert.Equal({"饮料/0", "茶/1"}, MasterData.Rows("select ClassName, ParentID from " & Table))
+        Assert.Equal({"饮料/0"}, MasterData.Rows("select ClassName, ParentID from " & Table))
         Assert.Equal(Enumerable.Repeat({"确定提交该数据？！", "操作成功!"}, 5).SelectMany(Function(x) x).Concat({"确定删除该数据？注意，如果该分类包含子类也将会删除！", "删除成功!"}), Ui.Messages)
     End Sub
 
