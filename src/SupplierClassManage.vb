@@ -24,8 +24,8 @@ Public Class SupplierClassManage
     End Sub
     ''' <summary>
     ''' Adds the rows of StrSql under TTnode, or at the root when TTnode is Nothing, then recurses
-    ''' into each row's children. Tag holds ClassID as text, which AfterSelect reads back. The
-    ''' connection of obj must be open for the whole walk.
+    ''' into each row's children. Tag holds ClassID as text, which AfterSelect reads back. obj needs
+    ''' the connection string of an earlier OpenDB; while it is closed, each query opens it again.
     ''' </summary>
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
         Dim NewNode As New TreeNode
