@@ -24,8 +24,8 @@ Public Class SupplierClassManage
     End Sub
     ''' <summary>
     ''' Adds the rows of StrSql under TTnode, or at the root when TTnode is Nothing, then recurses
-    ''' into each row's children. Tag holds ClassID as text, which AfterSelect reads back. The
-    ''' connection of obj must be open for the whole walk.
+    ''' into each row's children. Tag holds ClassID as text, which AfterSelect reads back. obj needs
+    ''' the connection string of an earlier OpenDB; while it is closed, each query opens it again.
     ''' </summary>
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
         Dim NewNode As New TreeNode
@@ -95,6 +95,17 @@ Public Class SupplierClassManage
             End If
         Next
     End Sub
+    ''' <summary>
+    ''' Deletes every descendant of the class, deepest first; False as soon as a delete fails.
+    ''' </summary>
+    Private Function DeleteSubClass(ByVal myobj As ClassData, ByVal ClassID As Integer) As Boolean
+        Dim MyTable As DataTable
+        MyTable = myobj.GetDateSetNoName("select * from SupplierClass where ParentID=" & ClassID).Tables(0)
+        For i = 0 To MyTable.Rows.Count - 1
+            If DeleteSubClass(myobj, Val(MyTable.Rows(i)("ClassID").ToString)) = False Then Return False
+        Next
+        Return myobj.ExecuteCommand("Delete From SupplierClass where ParentID=" & ClassID)
+    End Function
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         buttonMode = "Add"
         ClassComboBox.Items.Clear()
@@ -210,7 +221,7 @@ Public Class SupplierClassManage
         Dim StrSql As String = "Delete From SupplierClass where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
         Dim [myclass] As New ClassData
         If [myclass].OpenDB = True Then
-            If [myclass].ExecuteCommand(StrSql) Then
+            If [myclass].ExecuteCommand(StrSql) AndAlso DeleteSubClass([myclass], Val(ClassIDTextBox.Text)) Then
                 MsgBox("删除成功!")
             Else
                 MsgBox("删除失败!")
@@ -259,6 +270,7 @@ Public Class SupplierClassManage
             ClassDescribeTextBox.Text = MyTable.Rows(0)("ClassDescribe").ToString
             ParentIDTextBox.Text = MyTable.Rows(0)("ParentID").ToString
             ClassSubmitButton.Enabled = False
+            myobj.CloseDB()
         End If
     End Sub
     Private Sub InOrderTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles InOrderTextBox.KeyPress
