@@ -534,9 +534,10 @@ MiarcCode:
 
             TClass.ExecuteCommand(StrSql)
             Dim PListID As Integer
-            ' Takes the highest list ID as the one just inserted; the header row must be written
-            ' before any detail line so that its ID can be referenced.
-            StrSql = "select top 1 ID from ProductInList order by ID desc"
+            ' Takes the ID that this connection's insert just made, whatever other workstations
+            ' insert meanwhile; the header row must be written before any detail line so that its ID
+            ' can be referenced.
+            StrSql = "select @@IDENTITY as ID"
             MyDataReader = TClass.GetDataReader(StrSql)
             If MyDataReader.Read Then
                 ' Replaces the placeholder number with the stored list ID; the prints and the

@@ -10,7 +10,8 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>
         ''' Rewrites one statement outside its quoted strings: Now() and getdate(), #date# literals,
-        ''' select top N, identity keys, default now(), and text columns that compare without case.
+        ''' select top N, identity keys, @@IDENTITY (the connection's last insert), default now(), and
+        ''' text columns that compare without case.
         ''' </summary>
         Public Function ToSqlite(ByVal Sql As String) As String
             Dim Parts() As String = Regex.Split(Sql, "('(?:[^']|'')*')")
@@ -22,6 +23,7 @@ Namespace Global.System.Data.OleDb
                 s = Regex.Replace(s, "convert\s*\(\s*varchar\s*\(\s*\d+\s*\)\s*,\s*getdate\s*\(\s*\)\s*,\s*120\s*\)", SqliteNow, RegexOptions.IgnoreCase)
                 s = Regex.Replace(s, "\bdefault\s+(now|getdate)\s*\(\s*\)", "default (" & SqliteNow & ")", RegexOptions.IgnoreCase)
                 s = Regex.Replace(s, "\b(now|getdate)\s*\(\s*\)", SqliteNow, RegexOptions.IgnoreCase)
+                s = Regex.Replace(s, "@@identity\b", "last_insert_rowid()", RegexOptions.IgnoreCase)
                 s = Regex.Replace(s, "\bint\s+identity\s*\(\s*1\s*,\s*1\s*\)\s*primary\s+key", "integer primary key autoincrement", RegexOptions.IgnoreCase)
                 If IsCreate Then s = Regex.Replace(s, "\b(n?varchar\s*\(\s*\d+\s*\))", "$1 collate nocase", RegexOptions.IgnoreCase)
                 Dim Top As Match = Regex.Match(s, "\bselect\s+(distinct\s+)?top\s+(\d+)\s", RegexOptions.IgnoreCase)

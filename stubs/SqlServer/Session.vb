@@ -12,6 +12,8 @@ Friend Class Session
     Private Connection As SqliteConnection
     Private Transaction As SqliteTransaction
     Private TransactionId As Long
+    ''' <summary>@@IDENTITY: the last identity this session inserted, kept across its SQLite connections.</summary>
+    Private Identity As String = "null"
     Private Shared LastTransactionId As Long
 
     ''' <summary>A database name: a word, [bracketed], 'quoted' or a @parameter.</summary>
@@ -312,7 +314,7 @@ Friend Class Session
     Private Sub RunSqlite(ByVal Sql As String, ByVal Pars As Dictionary(Of String, Object), ByVal Reply As Tokens, ByVal DoneToken As Byte)
         If Connection Is Nothing Then Connection = Open(Database)
         Using Command As SqliteCommand = Connection.CreateCommand()
-            Command.CommandText = ToSqlite(Sql)
+            Command.CommandText = ToSqlite(Regex.Replace(Sql, "@@identity\b", Identity, RegexOptions.IgnoreCase))
             Command.Transaction = Transaction
             For Each p In Pars
                 If Sql.IndexOf(p.Key, StringComparison.OrdinalIgnoreCase) >= 0 Then Command.Parameters.Add(New SqliteParameter(p.Key, p.Value))
@@ -320,6 +322,8 @@ Friend Class Session
             Using Reader As SqliteDataReader = Command.ExecuteReader()
                 If Reader.FieldCount = 0 Then
                     Reply.Done(DoneToken, &H11, 0, Math.Max(0, Reader.RecordsAffected))
+                    Reader.Close()
+                    If Regex.IsMatch(Sql, "^\s*insert\b", RegexOptions.IgnoreCase) Then Identity = CStr(New SqliteCommand("select last_insert_rowid()", Connection, Transaction).ExecuteScalar())
                     Return
                 End If
                 Dim Rows As New List(Of Object())

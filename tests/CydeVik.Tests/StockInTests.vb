@@ -46,6 +46,16 @@ Public Class StockInTests
         Assert.Equal("I-" & Now.Year & "-00000002 (", Left(CydeVik.My.Forms.ProductInManage.ListComboBox.Items(0).ToString, 17))
     End Sub
 
+    ''' <summary>Another workstation's list, saved right after this one's header, takes none of its lines.</summary>
+    <Fact>
+    Public Sub LinesStayWithTheirListWhenAnotherIsSavedMeanwhile()
+        MasterData.Seed("create trigger OtherDesk after insert on ProductInList when new.CreatorID <> 99 begin insert into ProductInList (CreatorID,SupplierID,RecordTime) values (99,1,datetime('now')); end")
+        Dim Form = OpenWithTwoLines()
+        Ui.Answering(Sub() Form.InSubmitButton.PerformClick(), "OK;OK;No;No")
+        Assert.Equal("单号：I-" & Now.ToString("yyyy") & "-00000001 入库完成！", Ui.Messages.Last.Split(vbLf)(0))
+        Assert.Equal({"1", "1"}, MasterData.Rows("select ProductInListID from ProductIn"))
+    End Sub
+
     <Fact>
     Public Sub WarnsOfAPriceOfNothing()
         Dim Water = Stock.AddProduct("6903", "水", 0, 1, 10)
