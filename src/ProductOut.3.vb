@@ -49,6 +49,7 @@ Handle:
         If obj.OpenDB() Then
             objRecordSet = obj.GetDateSet(Str, "Product")
             ProductDataGridView.DataSource = objRecordSet.Tables("Product").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
@@ -61,6 +62,7 @@ Handle:
             ' Lists products regardless of IsValid, unlike ShowButton, which adds IsValid=1.
             objRecordSet = obj.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID ", "Product")
             ProductDataGridView.DataSource = objRecordSet.Tables("Product").DefaultView
+            obj.CloseDB()
         End If
     End Sub
 
@@ -184,11 +186,15 @@ Handle:
                 End If
                 If ProductPrice <= 0 Then
                     If MessageBox.Show("该商品价格不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Cancel Then
+                        tr.Close()
+                        obj.CloseDB()
                         Exit Sub
                     End If
                 End If
                 If CDbl(tr("库存")) <= 0 Then
                     If MessageBox.Show("该商品库存不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Cancel Then
+                        tr.Close()
+                        obj.CloseDB()
                         Exit Sub
                     End If
                 End If
@@ -216,6 +222,8 @@ Handle:
                 Me.ProductOutDataGridView.Rows.Add(tempR)
             Else
                 MsgBox("该产品不存在！")
+                tr.Close()
+                obj.CloseDB()
                 Exit Sub
             End If
             ' Clears and refocuses the barcode box so the next scan starts from empty input.

@@ -59,6 +59,7 @@ Partial Public Class ProductOut
             row = ProductOutDataGridView.Rows.Count
             If row <= 0 Then
                 MsgBox("当前没有出库的商品！")
+                cde.CloseDB()
                 Return False
             End If
             ' True selects SQL Server syntax, where style 120 gives "yyyy-mm-dd hh:mi:ss";

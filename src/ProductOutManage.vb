@@ -173,7 +173,7 @@ Public Class ProductOutManage
             Dim ds As DataSet = obj3.GetDateSet(StrSql, "ProductOut")
             '设置DataGridView的数据源
             ProductOutDataGridView.DataSource = ds.Tables("ProductOut").DefaultView
-
+            obj3.CloseDB()
         End If
 
         ProductCount()
@@ -222,6 +222,7 @@ Public Class ProductOutManage
             n = ProductOutDataGridView.Rows.Count '获取行数
             If n <= 0 Then
                 MsgBox("当前没有要处理的商品！")
+                code_obj.CloseDB()
                 Exit Sub
             End If
             Dim proN As Double = 0
