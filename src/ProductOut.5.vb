@@ -41,7 +41,7 @@ Partial Public Class ProductOut
         End With
 
         mstr = vbLf + Modcon.CompanyName & "出库单" & vbLf
-        mstr = mstr & "单号：" & PLID & "   打印时间：" + Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        mstr = mstr & "单号：" & PLID & "   打印时间：" + Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         mstr = mstr & "客户：_____ 联系人：_____ 客户电话：_____ 地址：__________" & vbLf
         If SellerComboBox.SelectedIndex <> -1 Then
             Dim temp_a As item = TryCast(SellerComboBox.Items(SellerComboBox.SelectedIndex), item)
@@ -57,7 +57,7 @@ Partial Public Class ProductOut
                         ' the customer's name, contact, phone and address; with no match the
                         ' placeholders stay.
                         mstr = vbLf + Modcon.CompanyName & "出库单" & vbLf
-                        mstr = mstr & "单号：" & PLID & "   打印时间：" + Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+                        mstr = mstr & "单号：" & PLID & "   打印时间：" + Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         mstr = mstr & "客户：" & thisDataReader("MyName").ToString & " 联系人：" & thisDataReader("ContactName").ToString & " 客户电话：" & thisDataReader("Telephone").ToString & " 地址：" & thisDataReader("Address").ToString & vbLf
                     End If
                     thisDataObj.CloseDB()

@@ -32,7 +32,7 @@ Partial Public Class ProductOut
         TitleContents = Modcon.CompanyName & "出库单"
         TitleDrawLineNum = 2
         '自定义具体详细内容
-        DrawContents = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        DrawContents = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         DrawContents = DrawContents & "    客户：________ 联系人：_____ 客户电话：________ 地址：____________________ " & vbLf
         DrawContentLineNum = 2
         If SellerComboBox.SelectedIndex <> -1 Then
@@ -47,7 +47,7 @@ Partial Public Class ProductOut
                     If ADOrd.Read Then
                         TitleContents = Modcon.CompanyName & "出库单"
 
-                        DrawContents = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+                        DrawContents = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         DrawContents = DrawContents & "    客户：" & ADOrd("MyName").ToString() & " 联系人：" & ADOrd("ContactName").ToString() & " 客户电话：" & ADOrd("Telephone").ToString() & " 地址：" & ADOrd("Address").ToString() & vbLf & vbLf
                     End If
                     Db.CloseDB()

@@ -378,7 +378,7 @@ Public Class ProductOutManage
 
         ListNum = "O-" & Now.ToString("yyyy") & "-" & "________"
         Competence = vbLf & Modcon.CompanyName & "出库单" & vbLf
-        Competence = Competence & "单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        Competence = Competence & "单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         Competence += "客户：_____ 联系人：_____ 客户电话：_____ 地址：" & "__________" & vbLf
         objApp.Cells(i, 1) = Competence
         i = i + 1
@@ -450,7 +450,7 @@ Public Class ProductOutManage
         ListNum = "O-" & Now.ToString("yyyy") & "-" & "________"
         Competence1 = Modcon.CompanyName & "出库单"
         b = 2
-        Competence2 = "    单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd hh:mm:ss") & vbLf
+        Competence2 = "    单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
         Competence2 += "    客户：________ 联系人：_____ 客户电话：________ 地址：____________________ " & vbLf
         left2 = 2
         ProductCount()
