@@ -6,7 +6,7 @@ Partial Public Class ProductOut
     Inherits System.Windows.Forms.Form
 
     '打印函数
-    Public Sub ProductListPrint()
+    Public Function ProductListPrint() As Boolean
         Dim TitleContentGap As Integer = 3 '这里的间隔是指从"目录"到"内容"间需要间隔几行
 
         Dim TitleContents As String = "" '"标题"显示的内容
@@ -113,8 +113,10 @@ Partial Public Class ProductOut
             End If
         Catch ex As Exception
             MsgBox("打印错误，打印失败！请联系相关技术人员。", MsgBoxStyle.Critical, "错误")
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
 
     '按产品ID搜索
     Private Sub ByIDTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -135,7 +137,7 @@ Partial Public Class ProductOut
                 MsgBox("当前没有出库的商品！")
             Else
                 If ProductOutDatabase() = True Then
-                    ProductListPrint()
+                    If Not ProductListPrint() Then MsgBox("出库成功！") : Exit Sub
                     MsgBox("出库并发送打印成功！")
                     ProductOutDataGridView.Rows.Clear()
                     ProductOutDataGridView.Refresh()

@@ -52,4 +52,17 @@ Public Class StockOutTests
         Assert.Equal({"该商品库存不正常！！！是否继续？", "出库数量大于库存,是否继续？", "该商品库存不正常！！！是否继续？", "确定出库？！", "出库成功！"}, Ui.Messages.Skip(2).Take(5))
         Assert.Equal("-6", StoreNum(Sprite))
     End Sub
+
+    ''' <summary>After F8 has saved a list, the next one, not saved yet, is exported with no number.</summary>
+    <Fact>
+    Public Sub F8StartsTheNextListWithoutANumber()
+        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "CydeVik.StockOutTests")
+        If IO.Directory.Exists(Folder) Then IO.Directory.Delete(Folder, True)
+        Environment.SetEnvironmentVariable("EXCEL_DIR", Folder)
+        Dim Form = Stock.Open(Main, "ProductOutButton", "6901")
+        Ui.Answering(Sub() Stock.Press(Form, Keys.F8), OnForm:=AddressOf Stock.NoPrint)
+        Stock.Open(Main, "ProductOutButton", "6902")
+        MasterData.Find(Form, "ExcelButton").PerformClick()
+        Assert.Contains("单号：O-" & Now.Year & "-________", IO.File.ReadAllText(IO.Directory.GetFiles(Folder).Single))
+    End Sub
 End Class
