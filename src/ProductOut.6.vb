@@ -141,6 +141,7 @@ Partial Public Class ProductOut
                     MsgBox("出库并发送打印成功！")
                     ProductOutDataGridView.Rows.Clear()
                     ProductOutDataGridView.Refresh()
+                    PLID = "O-" & Now.ToString("yyyy") & "-________"
                 Else
                     MsgBox("出库失败！")
                 End If
