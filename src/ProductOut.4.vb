@@ -72,7 +72,7 @@ Partial Public Class ProductOut
             cde.ExecuteCommand(SQL)
 
             '取最后插入项目
-            SQL = "select top 1 ID from ProductOutList order by ID desc"
+            SQL = "select @@IDENTITY as ID"
             sr = cde.GetDataReader(SQL)
             If sr.Read = True Then
                 PLID = "O-" & Now.ToString("yyyy") & "-" & PLIDStringFormat(sr("ID"), 8)

@@ -53,14 +53,19 @@ Public Class StockOutTests
         Assert.Equal("-6", StoreNum(Sprite))
     End Sub
 
-    ''' <summary>After F8 has saved a list, the next one, not saved yet, is exported with no number.</summary>
+    ''' <summary>
+    ''' F8 saves the lines under their own list, though another workstation saves one right after its
+    ''' header, and the next list, not saved yet, is exported with no number.
+    ''' </summary>
     <Fact>
-    Public Sub F8StartsTheNextListWithoutANumber()
+    Public Sub F8SavesToItsOwnListAndStartsTheNextWithoutANumber()
+        MasterData.Seed("create trigger OtherDesk after insert on ProductOutList when new.CreatorID <> 99 begin insert into ProductOutList (CreatorID,SellerID,RecordTime) values (99,1,datetime('now')); end")
         Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "CydeVik.StockOutTests")
         If IO.Directory.Exists(Folder) Then IO.Directory.Delete(Folder, True)
         Environment.SetEnvironmentVariable("EXCEL_DIR", Folder)
         Dim Form = Stock.Open(Main, "ProductOutButton", "6901")
         Ui.Answering(Sub() Stock.Press(Form, Keys.F8), OnForm:=AddressOf Stock.NoPrint)
+        Assert.Equal({"1"}, MasterData.Rows("select ProductOutListID from ProductOut"))
         Stock.Open(Main, "ProductOutButton", "6902")
         MasterData.Find(Form, "ExcelButton").PerformClick()
         Assert.Contains("单号：O-" & Now.Year & "-________", IO.File.ReadAllText(IO.Directory.GetFiles(Folder).Single))
