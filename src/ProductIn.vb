@@ -704,7 +704,7 @@ MiarcCode:
     End Sub
 
 
-    Public Sub ProductListPrint()
+    Public Function ProductListPrint() As Boolean
         Dim TitleRowNum As Integer = 1
         Dim TileStr As String = ""
         Dim TitleStr1 As String = ""
@@ -802,9 +802,10 @@ MiarcCode:
         Catch ex As Exception
             ' Any printing exception ends here with a generic message; nothing is retried.
             MsgBox("打印错误，打印失败！请联系相关技术人员。", MsgBoxStyle.Critical, "错误")
+            Return False
         End Try
-
-    End Sub
+        Return True
+    End Function
 
     Private Sub ByNameTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ByNameTextBox.TextChanged
         Dim StrSql As String
@@ -843,10 +844,11 @@ MiarcCode:
         If e.KeyCode = Keys.F7 Then
             If ProductInDataGridView.Rows.Count <= 0 Then MsgBox("当前没有入库的商品！") : Exit Sub
             If ProductInDatabase() Then
-                ProductListPrint()
+                If Not ProductListPrint() Then MsgBox("入库成功！") : Exit Sub
                 MsgBox("入库并发送打印成功！")
                 ProductInDataGridView.Rows.Clear()
                 ProductInDataGridView.Refresh()
+                PLID = "I-" & Now.ToString("yyyy") & "-________"
 
             Else
                 MsgBox("入库失败！")

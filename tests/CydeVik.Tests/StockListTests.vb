@@ -50,6 +50,7 @@ Public Class StockListTests
         Assert.True(Form.Visible)
         Ui.Answering(Sub() Stock.Press(Form, SaveKey), OnForm:=AddressOf Stock.NoPrint)
         Assert.Equal(0, MasterData.Find(Form, "Product" & Table & "DataGridView").Rows.Count)
+        Assert.EndsWith("-________", Form.GetType.GetField("PLID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form))
         Assert.Equal(ColaStock, StoreNum(Cola))
         Ui.Answering(Sub() Form.Close())
         Assert.False(Form.Visible)
