@@ -216,12 +216,10 @@ Module ModFunction
         j = 0
         j = 1
         k = StrLen(CompanyDescribeString)
-        Dim Page As Integer = Math.Ceiling(k / 80)
 
-        ' A line that ends before a double-width character holds less than 80, so the lines go on
-        ' while text is left, past Page.
-        Dim m As Integer = 1
-        Do While m <= Page Or j <= Len(CompanyDescribeString)
+        ' Lines go on while text is left: a line that ends before a double-width character holds
+        ' less than 80, so k / 80 lines may not be enough.
+        Do While j <= Len(CompanyDescribeString)
             strCount2 = ""
             strCount3 = ""
             For n = j To k
@@ -232,9 +230,20 @@ Module ModFunction
                 End If
             Next
             strResult = strResult + strCount3 + vbLf
-            m = m + 1
         Loop
         Return strResult
+    End Function
+    ''' <summary>
+    ''' Deletes every descendant of the class in Table (a class table with ClassID and ParentID),
+    ''' deepest first; False as soon as a delete fails.
+    ''' </summary>
+    Public Function DeleteSubClass(ByVal Data As ClassData, ByVal Table As String, ByVal ClassID As Integer) As Boolean
+        Dim ClassTable As DataTable
+        ClassTable = Data.GetDateSetNoName("select * from " & Table & " where ParentID=" & ClassID).Tables(0)
+        For i As Integer = 0 To ClassTable.Rows.Count - 1
+            If Not DeleteSubClass(Data, Table, Val(ClassTable.Rows(i).Item("ClassID").ToString())) Then Return False
+        Next
+        Return Data.ExecuteCommand("Delete From " & Table & " where ParentID=" & ClassID)
     End Function
     Public Function GetDgvToTable(ByVal dgv As DataGridView) As DataTable
         Dim dt As New DataTable

@@ -95,17 +95,6 @@ Public Class ProductClassManage
             CheckClassTree("select * from ProductClass where ParentID=" & Val(ClassTable.Rows(i).Item("ClassID").ToString()), ParentID)
         Next
     End Sub
-    ''' <summary>
-    ''' Deletes every descendant of the class, deepest first; False as soon as a delete fails.
-    ''' </summary>
-    Private Function DeleteSubClass(ByVal Data As ClassData, ByVal ClassID As Integer) As Boolean
-        Dim ClassTable As DataTable
-        ClassTable = Data.GetDateSetNoName("select * from ProductClass where ParentID=" & ClassID).Tables(0)
-        For i As Integer = 0 To ClassTable.Rows.Count - 1
-            If Not DeleteSubClass(Data, Val(ClassTable.Rows(i).Item("ClassID").ToString())) Then Return False
-        Next
-        Return Data.ExecuteCommand("Delete From ProductClass where ParentID=" & ClassID)
-    End Function
 
     ''' <summary>
     ''' Submit acts only on "Add" and "Change". Nothing and "Delete" both end in the "请选择一个操作"
@@ -251,7 +240,7 @@ Public Class ProductClassManage
         "where ClassID=" & InNumFormat(Val(Me.ClassIDTextBox.Text)) & " "
         Dim TempClassData As New ClassData()
         If TempClassData.OpenDB() Then
-            If TempClassData.ExecuteCommand(strSql) AndAlso DeleteSubClass(TempClassData, Val(Me.ClassIDTextBox.Text)) Then
+            If TempClassData.ExecuteCommand(strSql) AndAlso DeleteSubClass(TempClassData, "ProductClass", Val(Me.ClassIDTextBox.Text)) Then
                 MsgBox("删除成功!")
             Else
                 MsgBox("删除失败!")

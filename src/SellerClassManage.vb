@@ -80,18 +80,6 @@ Public Class SellerClassManage
             CheckClassTree("select * from SellerClass where ParentID=" & Val(DS.Rows(i).Item("ClassID").ToString), ParentID)
         Next
     End Sub
-    ''' <summary>
-    ''' Deletes every descendant of the class, deepest first; False as soon as a delete fails.
-    ''' </summary>
-    Private Function DeleteSubClass(ByVal Cdo As ClassData, ByVal ClassID As Integer) As Boolean
-        Dim DS As DataTable
-        Dim i As Integer
-        DS = Cdo.GetDateSetNoName("select * from SellerClass where ParentID=" & ClassID).Tables(0)
-        For i = 0 To DS.Rows.Count - 1
-            If Not DeleteSubClass(Cdo, Val(DS.Rows(i).Item("ClassID").ToString)) Then Return False
-        Next
-        Return Cdo.ExecuteCommand("Delete From SellerClass where ParentID=" & ClassID)
-    End Function
     '添加按钮
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         buttonMode = "Add"
@@ -215,7 +203,7 @@ Public Class SellerClassManage
         Dim StrSql As String = "Delete From SellerClass where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
         obj = New ClassData
         If obj.OpenDB Then
-            If obj.ExecuteCommand(StrSql) AndAlso DeleteSubClass(obj, Val(ClassIDTextBox.Text)) Then
+            If obj.ExecuteCommand(StrSql) AndAlso DeleteSubClass(obj, "SellerClass", Val(ClassIDTextBox.Text)) Then
                 MsgBox("删除成功!")
             Else
                 MsgBox("删除失败!")

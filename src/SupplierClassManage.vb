@@ -95,17 +95,6 @@ Public Class SupplierClassManage
             End If
         Next
     End Sub
-    ''' <summary>
-    ''' Deletes every descendant of the class, deepest first; False as soon as a delete fails.
-    ''' </summary>
-    Private Function DeleteSubClass(ByVal myobj As ClassData, ByVal ClassID As Integer) As Boolean
-        Dim MyTable As DataTable
-        MyTable = myobj.GetDateSetNoName("select * from SupplierClass where ParentID=" & ClassID).Tables(0)
-        For i = 0 To MyTable.Rows.Count - 1
-            If DeleteSubClass(myobj, Val(MyTable.Rows(i)("ClassID").ToString)) = False Then Return False
-        Next
-        Return myobj.ExecuteCommand("Delete From SupplierClass where ParentID=" & ClassID)
-    End Function
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         buttonMode = "Add"
         ClassComboBox.Items.Clear()
@@ -221,7 +210,7 @@ Public Class SupplierClassManage
         Dim StrSql As String = "Delete From SupplierClass where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
         Dim [myclass] As New ClassData
         If [myclass].OpenDB = True Then
-            If [myclass].ExecuteCommand(StrSql) AndAlso DeleteSubClass([myclass], Val(ClassIDTextBox.Text)) Then
+            If [myclass].ExecuteCommand(StrSql) AndAlso DeleteSubClass([myclass], "SupplierClass", Val(ClassIDTextBox.Text)) Then
                 MsgBox("删除成功!")
             Else
                 MsgBox("删除失败!")

@@ -108,18 +108,6 @@ Public Class UserClassManage
 
     End Sub
 
-    ''' <summary>
-    ''' Deletes every descendant of the class, deepest first; False as soon as a delete fails.
-    ''' </summary>
-    Private Function DeleteSubClass(ByVal SClass As ClassData, ByVal ClassID As Integer) As Boolean
-        Dim DateSet As DataTable
-        DateSet = SClass.GetDateSetNoName("select * from UserClass where ParentID=" & ClassID).Tables(0)
-        For i = 0 To DateSet.Rows.Count - 1
-            If Not DeleteSubClass(SClass, Val(DateSet.Rows(i).Item("ClassID").ToString())) Then Return False
-        Next
-        Return SClass.ExecuteCommand("Delete From UserClass where ParentID=" & ClassID)
-    End Function
-
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
 
         buttonMode = "Add"
@@ -259,7 +247,7 @@ Public Class UserClassManage
         str = "Delete From UserClass where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
         Dim SClass As New ClassData
         If SClass.OpenDB Then
-            If SClass.ExecuteCommand(str) AndAlso DeleteSubClass(SClass, Val(ClassIDTextBox.Text)) Then
+            If SClass.ExecuteCommand(str) AndAlso DeleteSubClass(SClass, "UserClass", Val(ClassIDTextBox.Text)) Then
                 MsgBox("删除成功!")
             Else
                 MsgBox("删除失败!")
