@@ -160,10 +160,10 @@ Public Class ClassData
     ''' connection fail, so the caller must close it first.
     ''' </summary>
     Public Function GetDataReader(ByVal sSqlQuery As String) As System.Data.OleDb.OleDbDataReader
-        Dim mCommmand As OleDb.OleDbCommand
-        mCommmand = New OleDb.OleDbCommand(sSqlQuery, m_Connection)
+        Dim mCommand As OleDb.OleDbCommand
+        mCommand = New OleDb.OleDbCommand(sSqlQuery, m_Connection)
         Try
-            GetDataReader = mCommmand.ExecuteReader(CommandBehavior.Default)
+            GetDataReader = mCommand.ExecuteReader(CommandBehavior.Default)
         Catch err As OleDb.OleDbException
             '错误处理
             ErrorMessage(err, "数据库", "DBA")
@@ -225,23 +225,23 @@ Public Class ClassData
     End Function
 
     '得到指定查询SQL命令的Data_set
-    Public Function GetDateSet(ByVal sSql As String, ByVal strDataSetName As String) As DataSet
+    Public Function GetDataSet(ByVal sSql As String, ByVal strDataSetName As String) As DataSet
         Dim mDataSet As New DataSet
         Dim mAdapter As New OleDb.OleDbDataAdapter
         mAdapter = GetDataAdapter(sSql)
         ' strDataSetName names the filled table, not the DataSet.
         mAdapter.Fill(mDataSet, strDataSetName)
-        GetDateSet = mDataSet
+        GetDataSet = mDataSet
     End Function
 
     '得到没有设定dataset的数据集
-    Public Function GetDateSetNoName(ByVal sSql As String) As DataSet
+    Public Function GetDataSetNoName(ByVal sSql As String) As DataSet
         Dim mDataSet As New DataSet
         Dim mAdapter As New OleDb.OleDbDataAdapter
         mAdapter = GetDataAdapter(sSql)
         ' The filled table gets the default name "Table".
         mAdapter.Fill(mDataSet)
-        GetDateSetNoName = mDataSet
+        GetDataSetNoName = mDataSet
     End Function
 
     Public Function ExecuteCommandEx(ByVal sSql As String, ByVal ParamArray mPars() As OleDb.OleDbParameter) As Boolean

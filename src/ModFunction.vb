@@ -239,7 +239,7 @@ Module ModFunction
     ''' </summary>
     Public Function DeleteSubClass(ByVal Data As ClassData, ByVal Table As String, ByVal ClassID As Integer) As Boolean
         Dim ClassTable As DataTable
-        ClassTable = Data.GetDateSetNoName("select * from " & Table & " where ParentID=" & ClassID).Tables(0)
+        ClassTable = Data.GetDataSetNoName("select * from " & Table & " where ParentID=" & ClassID).Tables(0)
         For i As Integer = 0 To ClassTable.Rows.Count - 1
             If Not DeleteSubClass(Data, Table, Val(ClassTable.Rows(i).Item("ClassID").ToString())) Then Return False
         Next

@@ -49,7 +49,7 @@ Public Class PrintForm3
         Dim cmdString As Object = "select top 80 *  from ProductOut"
 
         If myDataProduct.OpenDB() = True Then
-            Dim myDataSetLook As DataSet = myDataProduct.GetDateSet(cmdString, "ProductShow") '产品表 '将产品的销售信息表，装入dataset
+            Dim myDataSetLook As DataSet = myDataProduct.GetDataSet(cmdString, "ProductShow") '产品表 '将产品的销售信息表，装入dataset
 
             ProductDataGridView.DataSource = myDataSetLook.Tables("ProductShow").DefaultView
             Dim MyDataReader As OleDbDataAdapter = myDataProduct.GetDataAdapter(cmdString)
@@ -71,7 +71,7 @@ Public Class PrintForm3
         Dim cmdString As Object = "select top 80 *  from ProductOut"
 
         If myDataProduct.OpenDB() = True Then
-            Dim myDataSetLook As DataSet = myDataProduct.GetDateSet(cmdString, "ProductShow") '产品表 '将产品的销售信息表，装入dataset
+            Dim myDataSetLook As DataSet = myDataProduct.GetDataSet(cmdString, "ProductShow") '产品表 '将产品的销售信息表，装入dataset
 
             ProductDataGridView.DataSource = myDataSetLook.Tables("ProductShow").DefaultView
             myDataProduct.CloseDB()

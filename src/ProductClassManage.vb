@@ -28,7 +28,7 @@ Public Class ProductClassManage
         ' children returns zero rows, which ends that branch.
         Dim Nodes As New TreeNode '节点
         Dim ClassTable As DataTable
-        ClassTable = obj.GetDateSetNoName(StrSql).tables(0)
+        ClassTable = obj.GetDataSetNoName(StrSql).tables(0)
         If (ClassTable.Rows.Count = 0) Then Exit Sub
         For i As Integer = 0 To ClassTable.Rows.Count - 1
             If TTnode Is Nothing Then '如果无需点就添加
@@ -57,7 +57,7 @@ Public Class ProductClassManage
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String)
         Dim ClassTable As DataTable
         Dim tmpHeadStr As String = HeadStr
-        ClassTable = obj.GetDateSetNoName(StrSql).tables(0)
+        ClassTable = obj.GetDataSetNoName(StrSql).tables(0)
         If (ClassTable.Rows.Count = 0) Then Exit Sub
         Dim Nodes As String
         For i As Integer = 0 To ClassTable.Rows.Count - 1
@@ -76,14 +76,14 @@ Public Class ProductClassManage
     '检查类别树--------递归函数-------- 检查当前菜单项是否在子树里面
     Private IsCheckClassTree As Boolean = True
     ''' <summary>
-    ''' Declared as Object, so calls such as OpenDB and GetDateSetNoName are bound late at run time.
+    ''' Declared as Object, so calls such as OpenDB and GetDataSetNoName are bound late at run time.
     ''' The loaders use it and expect OpenDB to have been called first.
     ''' </summary>
     Private obj As Object = New ClassData()
     '检查ParentID是不是该category子菜单
     Private Sub CheckClassTree(ByVal StrSql As String, ByVal ParentID As Integer)
         Dim ClassTable As DataTable
-        ClassTable = obj.GetDateSetNoName(StrSql).tables(0)
+        ClassTable = obj.GetDataSetNoName(StrSql).tables(0)
         '在子类中
         If (ClassTable.Rows.Count = 0) Then Exit Sub
         For i As Integer = 0 To ClassTable.Rows.Count - 1
@@ -284,7 +284,7 @@ Public Class ProductClassManage
         Dim ClassTable As DataTable
         Dim tempClassData As New ClassData()
         If tempClassData.OpenDB() Then
-            ClassTable = tempClassData.GetDateSetNoName("select * from ProductClass where ClassID=" & Val(Me.ClassTreeView.SelectedNode.Tag)).Tables(0)
+            ClassTable = tempClassData.GetDataSetNoName("select * from ProductClass where ClassID=" & Val(Me.ClassTreeView.SelectedNode.Tag)).Tables(0)
 
             Me.ClassIDTextBox.Text = ClassTable.Rows(0).Item("ClassID").ToString()
             '在Combox中加载

@@ -22,7 +22,7 @@ Public Class ProductIn
         Dim MyData As DataSet
         Dim TClass As New ClassData
         If TClass.OpenDB Then
-            MyData = TClass.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.IsValid=1  And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "Product")
+            MyData = TClass.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.IsValid=1  And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "Product")
             ProductDataGridView.DataSource = MyData.Tables("Product").DefaultView
         End If
 
@@ -60,7 +60,7 @@ MiarcCode:
         If ByStoreNumCheckBox.Checked = True Then StrSql = StrSql & " And A.StoreNum Between " & InNumFormat(ByStoreNumTextBox1.Text) & " and " & InNumFormat(ByStoreNumTextBox2.Text) & ""
         TClass = New ClassData
         If TClass.OpenDB Then
-            MyData = TClass.GetDateSet(StrSql, "Product")
+            MyData = TClass.GetDataSet(StrSql, "Product")
             ProductDataGridView.DataSource = MyData.Tables("Product").DefaultView
         End If
     End Sub
@@ -69,7 +69,7 @@ MiarcCode:
         Dim MyData As DataSet
         Dim TClass As New ClassData
         If TClass.OpenDB Then
-            MyData = TClass.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID ", "Product")
+            MyData = TClass.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID ", "Product")
             ProductDataGridView.DataSource = MyData.Tables("Product").DefaultView
         End If
     End Sub
@@ -96,7 +96,7 @@ MiarcCode:
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
         Dim TDataTable As DataTable
         Dim Tnode As New TreeNode
-        TDataTable = obj.GetDateSetNoName(StrSql).Tables(0)
+        TDataTable = obj.GetDataSetNoName(StrSql).Tables(0)
         '【获取当前类别层所有类别分类名和类别ID】
         If TDataTable.Rows.Count = 0 Then Exit Sub
         For i As Integer = 0 To TDataTable.Rows.Count - 1
@@ -194,7 +194,7 @@ MiarcCode:
         SupplierComboBox.Items.Clear()
         TClass = New ClassData
         If TClass.OpenDB Then
-            MyData = TClass.GetDateSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID ", "Supplier")
+            MyData = TClass.GetDataSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID ", "Supplier")
             For Each mydatarow As DataRow In MyData.Tables("Supplier").Rows
                 ' Each item carries the ID as its value; ProductInDatabase reads it back with
                 ' CInt.
@@ -207,7 +207,7 @@ MiarcCode:
 
         ' Reuses the same ClassData after CloseDB for a second open.
         If TClass.OpenDB Then
-            MyData = TClass.GetDateSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
+            MyData = TClass.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
             For Each mydatarow As DataRow In MyData.Tables("Creator").Rows
                 CreatorComboBox.Items.Add(New item(mydatarow("用户ID").ToString, mydatarow("用户名").ToString & "-" & mydatarow("名称").ToString & "(" & mydatarow("类别").ToString & ")"))
             Next
@@ -388,7 +388,7 @@ MiarcCode:
         If TClass.OpenDB Then
             ' Prefix search on every keystroke. Empty text becomes like '%', which lists every
             ' product with a barcode.
-            MyData = TClass.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.Barcode like '" & ByBarcodeTextBox.Text.Trim.Replace("'", "''") & "%'", "Product")
+            MyData = TClass.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.Barcode like '" & ByBarcodeTextBox.Text.Trim.Replace("'", "''") & "%'", "Product")
             ProductDataGridView.DataSource = MyData.Tables("Product").DefaultView
             TClass.CloseDB()
         End If
@@ -822,7 +822,7 @@ MiarcCode:
         Next
         StrSql = "select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 " & TSql
         If TClass.OpenDB Then
-            MyData = TClass.GetDateSet(StrSql, "Product")
+            MyData = TClass.GetDataSet(StrSql, "Product")
             ProductDataGridView.DataSource = MyData.Tables("Product").DefaultView
             TClass.CloseDB()
         End If
@@ -832,7 +832,7 @@ MiarcCode:
         Dim MyData As DataSet
         Dim TClass As New ClassData
         If TClass.OpenDB Then
-            MyData = TClass.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.ID=" & InNumFormat(ByIDTextBox.Text.Trim), "Product")
+            MyData = TClass.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.ID=" & InNumFormat(ByIDTextBox.Text.Trim), "Product")
             ProductDataGridView.DataSource = MyData.Tables("Product").DefaultView
             TClass.CloseDB()
         End If

@@ -17,7 +17,7 @@ Public Class ProductInManage
 
         ListComboBox.Items.Clear()
         If Obj2.OpenDB() Then
-            MyDataSet = Obj2.GetDateSet("select ID,RecordTime from ProductInList order by ID Desc", "ProductInList")
+            MyDataSet = Obj2.GetDataSet("select ID,RecordTime from ProductInList order by ID Desc", "ProductInList")
             For Each MyDataRow In MyDataSet.Tables("ProductInList").Rows
                 ListComboBox.Items.Add(New item(MyDataRow.Item("ID").ToString, "I-" & CDate(MyDataRow.Item("RecordTime").ToString).Year & "-" & PLIDStringFormat(CStr(MyDataRow.Item("ID")), 8) & " (" & CDate(MyDataRow.Item("RecordTime").ToString) & ")"))
             Next
@@ -32,7 +32,7 @@ Public Class ProductInManage
 
         SupplierComboBox.Items.Clear()
         If Obj.OpenDB() Then
-            MyDataSet = Obj.GetDateSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID ", "Supplier")
+            MyDataSet = Obj.GetDataSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID ", "Supplier")
             For Each MyDataRow2 In MyDataSet.Tables("Supplier").Rows
                 SupplierComboBox.Items.Add(New item(MyDataRow2.Item("供应商ID").ToString, MyDataRow2.Item("名称").ToString & "-" & MyDataRow2.Item("联系人").ToString & "(" & MyDataRow2.Item("类别").ToString & ")"))
             Next
@@ -41,7 +41,7 @@ Public Class ProductInManage
 
         CreatorComboBox.Items.Clear()
         If Obj.OpenDB() Then
-            MyDataSet = Obj.GetDateSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
+            MyDataSet = Obj.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
             For Each MyDataRow3 In MyDataSet.Tables("Creator").Rows
                 CreatorComboBox.Items.Add(New item(MyDataRow3.Item("用户ID").ToString, MyDataRow3.Item("用户名").ToString & "-" & MyDataRow3.Item("名称").ToString & "(" & MyDataRow3.Item("类别").ToString & ")"))
             Next
@@ -57,7 +57,7 @@ Public Class ProductInManage
     Private Sub LoadClassComboBox(ByVal StrSql As String, Optional ByVal HeadStr As String = Nothing)
         Dim T_HeadStr As String = HeadStr
         Dim Table As DataTable
-        Table = Obj.GetDateSetNoName(StrSql).Tables(0)
+        Table = Obj.GetDataSetNoName(StrSql).Tables(0)
         If Table.Rows.Count = 0 Then Exit Sub
         For i As Integer = 0 To Table.Rows.Count - 1
             Dim T_Str As String
@@ -154,7 +154,7 @@ Public Class ProductInManage
         Dim ZObj As New ClassData
         Dim TDataSet As DataSet
         If ZObj.OpenDB() Then
-            TDataSet = ZObj.GetDateSet(sql, "ProductIn")
+            TDataSet = ZObj.GetDataSet(sql, "ProductIn")
             ProductInDataGridView.DataSource = TDataSet.Tables("ProductIn").DefaultView
             ZObj.CloseDB()
         End If

@@ -11,7 +11,7 @@ Partial Public Class ProductManage
         If TheClassData.OpenDB Then
             ' Lists only valid products whose stock is below their normal stock, with Chinese
             ' column aliases that ProductCount reads by name.
-            TheDataSet = TheClassData.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.NormalStoreNum as 正常库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间,A.IsValid as 是否有效 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 And A.StoreNum<A.NormalStoreNum", "Product")
+            TheDataSet = TheClassData.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.NormalStoreNum as 正常库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间,A.IsValid as 是否有效 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 And A.StoreNum<A.NormalStoreNum", "Product")
             ProductDataGridView.DataSource = TheDataSet.Tables("Product").DefaultView
             ' The connection is closed only when OpenDB succeeded; otherwise the grid keeps its
             ' old data.

@@ -97,7 +97,7 @@ Partial Public Class ProductManage
         Dim ada As DataTable
         Dim tnode As New TreeNode
         Dim i As Integer
-        ada = obj.GetDateSetNoName(StrSql).Tables(0)
+        ada = obj.GetDataSetNoName(StrSql).Tables(0)
         ' No rows ends this level of the recursion.
         If ada.Rows.Count = 0 Then Exit Sub
         For i = 0 To ada.Rows.Count - 1
@@ -129,9 +129,9 @@ Partial Public Class ProductManage
             ' Because of the inner join and IsValid=1, products that are marked invalid, or whose
             ' ClassID has no ProductClass row, never appear here.
             sqlStr = "select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.NormalStoreNum as 正常库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间,A.IsValid as 是否有效 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag)
-            Dim MyDateSet As DataSet = KclassData.GetDateSet(sqlStr, "Product")
+            Dim MyDataSet As DataSet = KclassData.GetDataSet(sqlStr, "Product")
 
-            ProductDataGridView.DataSource = MyDateSet.Tables("Product").DefaultView
+            ProductDataGridView.DataSource = MyDataSet.Tables("Product").DefaultView
             KclassData.CloseDB()
         End If
 
@@ -142,7 +142,7 @@ Partial Public Class ProductManage
         Dim Str As String = HeadStr
         Dim tmpStr As String
         Dim i As Integer    '定义循环变量
-        ada = obj.GetDateSetNoName(StrSql).Tables(0)
+        ada = obj.GetDataSetNoName(StrSql).Tables(0)
         If ada.Rows.Count = 0 Then Exit Sub
         For i = 0 To ada.Rows.Count - 1 '循环查出全部节点
             ' The last child gets the closing branch and passes two spaces down instead of a

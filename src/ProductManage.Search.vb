@@ -78,7 +78,7 @@ Partial Public Class ProductManage
         ' reloaded.
         IDTextBox.Text = ""
         If MyObj.OpenDB = True Then
-            MyDs = MyObj.GetDateSet(sub_str, "Product")
+            MyDs = MyObj.GetDataSet(sub_str, "Product")
             ' Column 0 of every grid query is the product ID, and the row click reads it from
             ' Cells(0). Keep A.ID first in any select that feeds this grid.
             ProductDataGridView.DataSource = MyDs.Tables("Product").DefaultView
@@ -97,7 +97,7 @@ Partial Public Class ProductManage
         If MyObj.OpenDB = True Then
             ' This uses a left join with no IsValid filter. Invalid products and products whose
             ' class row is missing are listed too, the latter with a blank class.
-            MyDs = MyObj.GetDateSet("select distinct A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.NormalStoreNum as 正常库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间,A.IsValid as 是否有效 from ProductMain A left Join ProductClass B On A.ClassID=B.ClassID", "Product")
+            MyDs = MyObj.GetDataSet("select distinct A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.NormalStoreNum as 正常库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间,A.IsValid as 是否有效 from ProductMain A left Join ProductClass B On A.ClassID=B.ClassID", "Product")
             ProductDataGridView.DataSource = MyDs.Tables("Product").DefaultView
             MyObj.CloseDB()
         End If
@@ -213,7 +213,7 @@ Partial Public Class ProductManage
         If MyObj.OpenDB = True Then
             ' With an empty box, the prefix pattern is just '%', which matches every non-null
             ' barcode.
-            MyDs = MyObj.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.Barcode like '" & Replace(ByBarcodeTextBox.Text.Trim(), "'", "''") & "%'", "Product")
+            MyDs = MyObj.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.Barcode like '" & Replace(ByBarcodeTextBox.Text.Trim(), "'", "''") & "%'", "Product")
             ProductDataGridView.DataSource = MyDs.Tables("Product").DefaultView
             MyObj.CloseDB()
         End If
@@ -245,7 +245,7 @@ Partial Public Class ProductManage
         Next
 
             If MyObj.OpenDB = True Then
-                MyDs = MyObj.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 " & sub_str & "", "Product")
+                MyDs = MyObj.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 " & sub_str & "", "Product")
                 ProductDataGridView.DataSource = MyDs.Tables("Product").DefaultView
                 MyObj.CloseDB()
             End If
@@ -274,7 +274,7 @@ Partial Public Class ProductManage
         If MyObj.OpenDB = True Then
             ' This runs on every keystroke with no IsValid filter. It returns at most the rows
             ' carrying that exact ID.
-            MyDs = MyObj.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.ID=" & InNumFormat(ByIDTextBox.Text.Trim()) & "", "Product")
+            MyDs = MyObj.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.ID=" & InNumFormat(ByIDTextBox.Text.Trim()) & "", "Product")
             ProductDataGridView.DataSource = MyDs.Tables("Product").DefaultView
             MyObj.CloseDB()
         End If

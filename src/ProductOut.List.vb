@@ -47,7 +47,7 @@ Handle:
         End If
         obj = New ClassData
         If obj.OpenDB() Then
-            objRecordSet = obj.GetDateSet(Str, "Product")
+            objRecordSet = obj.GetDataSet(Str, "Product")
             ProductDataGridView.DataSource = objRecordSet.Tables("Product").DefaultView
             obj.CloseDB()
         End If
@@ -60,7 +60,7 @@ Handle:
         obj = New ClassData
         If obj.OpenDB() Then
             ' Lists products regardless of IsValid, unlike ShowButton, which adds IsValid=1.
-            objRecordSet = obj.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID ", "Product")
+            objRecordSet = obj.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID ", "Product")
             ProductDataGridView.DataSource = objRecordSet.Tables("Product").DefaultView
             obj.CloseDB()
         End If
@@ -85,7 +85,7 @@ Handle:
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
         Dim rs As DataTable
         Dim node As New TreeNode()
-        rs = obj.GetDateSetNoName(StrSql).Tables(0)
+        rs = obj.GetDataSetNoName(StrSql).Tables(0)
         If rs.Rows.Count = 0 Then
             Exit Sub
         End If

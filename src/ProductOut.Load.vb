@@ -92,12 +92,12 @@ Partial Public Class ProductOut
         ' fails, the list has already been cleared, so it stays empty.
         Dim ShopData As New ClassData
         If ShopData.OpenDB Then
-            Dim tempDateSet As DataSet
+            Dim tempDataSet As DataSet
             ' The Chinese aliases are the names read back from each row below, so renaming one
             ' here breaks the lookup. Ordering by ClassID keeps dealers of the same class next to
             ' each other.
-            tempDateSet = ShopData.GetDateSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID order by A.ClassID ", "Seller")
-            For Each tempDataRow As DataRow In tempDateSet.Tables("Seller").Rows
+            tempDataSet = ShopData.GetDataSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID order by A.ClassID ", "Seller")
+            For Each tempDataRow As DataRow In tempDataSet.Tables("Seller").Rows
                 ' Each entry carries the dealer ID plus display text shaped like
                 ' name-contact(class).
                 SellerComboBox.Items.Add(New item(tempDataRow.Item("代理商ID").ToString, tempDataRow.Item("名称").ToString + "-" + tempDataRow.Item("联系人").ToString + "(" + tempDataRow.Item("类别").ToString + ")"))
@@ -107,11 +107,11 @@ Partial Public Class ProductOut
         '----------读入经办人-----------
         CreatorComboBox.Items.Clear()
         If ShopData.OpenDB Then
-            Dim tempDateSet As DataSet
+            Dim tempDataSet As DataSet
             ' This query returns every user row, and the aliases must match the lookups in the
             ' loop below.
-            tempDateSet = ShopData.GetDateSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
-            For Each tempDataRow As DataRow In tempDateSet.Tables("Creator").Rows
+            tempDataSet = ShopData.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
+            For Each tempDataRow As DataRow In tempDataSet.Tables("Creator").Rows
                 CreatorComboBox.Items.Add(New item(tempDataRow.Item("用户ID").ToString, tempDataRow.Item("用户名").ToString + "-" + tempDataRow.Item("名称").ToString + "(" + tempDataRow.Item("类别").ToString + ")"))
             Next
             ShopData.CloseDB()
@@ -121,12 +121,12 @@ Partial Public Class ProductOut
     Private Sub ClassTreeView_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles ClassTreeView.AfterSelect
         Dim ShopData As New ClassData
         If ShopData.OpenDB Then
-            Dim tempDateSet As DataSet
+            Dim tempDataSet As DataSet
             ' Val turns the node Tag into a number, so only digits reach the query text. A Tag
             ' with no leading number gives 0. Only products with IsValid=1 in the selected class
             ' are listed, and the aliases become the column names of the bound table.
-            tempDateSet = ShopData.GetDateSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "Product")
-            ProductDataGridView.DataSource = tempDateSet.Tables("Product").DefaultView
+            tempDataSet = ShopData.GetDataSet("select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "Product")
+            ProductDataGridView.DataSource = tempDataSet.Tables("Product").DefaultView
             ShopData.CloseDB()
         End If
     End Sub

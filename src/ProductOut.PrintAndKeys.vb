@@ -125,7 +125,7 @@ Partial Public Class ProductOut
         Dim MyDataSet As DataSet
         If Db.OpenDB Then
             SqlStr = "select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.ID like '" & InNumFormat(ByIDTextBox.Text.Trim) & "%' "
-            MyDataSet = Db.GetDateSet(SqlStr, "Product")
+            MyDataSet = Db.GetDataSet(SqlStr, "Product")
             ProductDataGridView.DataSource = MyDataSet.Tables("Product").DefaultView
             Db.CloseDB()
         End If
@@ -166,7 +166,7 @@ Partial Public Class ProductOut
         Dim MyDataSet As DataSet
         If Db.OpenDB Then
             SqlStr = "select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.Barcode like '" & InStringFormat(ByBarcodeTextBox.Text.Trim) & "%'"
-            MyDataSet = Db.GetDateSet(SqlStr, "Product")
+            MyDataSet = Db.GetDataSet(SqlStr, "Product")
             ProductDataGridView.DataSource = MyDataSet.Tables("Product").DefaultView
             Db.CloseDB()
         End If
@@ -216,7 +216,7 @@ Partial Public Class ProductOut
         If Db.OpenDB Then
             SqlStr = "select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID  And A.IsValid=1 " & SearchStr
 
-            MyDataSet = Db.GetDateSet(SqlStr, "Product")
+            MyDataSet = Db.GetDataSet(SqlStr, "Product")
             ProductDataGridView.DataSource = MyDataSet.Tables("Product").DefaultView
             Db.CloseDB()
         End If
@@ -230,7 +230,7 @@ Partial Public Class ProductOut
         Dim MyDataSet As DataSet
         If Db.OpenDB Then
             SqlStr = "select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.ID=" & InNumFormat(ByIDTextBox.Text.Trim)
-            MyDataSet = Db.GetDateSet(SqlStr, "Product")
+            MyDataSet = Db.GetDataSet(SqlStr, "Product")
             ProductDataGridView.DataSource = MyDataSet.Tables("Product").DefaultView
             Db.CloseDB()
         End If

@@ -17,7 +17,7 @@ Public Class ProductOutManage
         ListComboBox.Items.Clear()
 
         If Obj2.OpenDB = True Then
-            Dim Ds2 As DataSet = Obj2.GetDateSet("select ID,RecordTime from ProductOutList order by ID Desc", "ProductOutList")
+            Dim Ds2 As DataSet = Obj2.GetDataSet("select ID,RecordTime from ProductOutList order by ID Desc", "ProductOutList")
             Dim Rows2 As DataRow
             For Each Rows2 In Ds2.Tables("ProductOutList").Rows
                 ListComboBox.Items.Add(New item(Rows2("ID").ToString, "O-" & CDate(Rows2("RecordTime").ToString).Year & "-" & PLIDStringFormat(Rows2("ID"), 8) & " (" & CDate(Rows2("RecordTime").ToString) & ")"))
@@ -35,7 +35,7 @@ Public Class ProductOutManage
 
         SellerComboBox.Items.Clear()
         If Obj.OpenDB = True Then
-            Dim Ds2 As DataSet = Obj.GetDateSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID order by A.ClassID ", "Seller")
+            Dim Ds2 As DataSet = Obj.GetDataSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.ContactName as 联系人,A.Address as 地址 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID order by A.ClassID ", "Seller")
             Dim Rows2 As DataRow
             For Each Rows2 In Ds2.Tables("Seller").Rows
                 SellerComboBox.Items.Add(New item(Rows2("代理商ID").ToString, Rows2("名称").ToString & "-" & Rows2("联系人").ToString & "(" & Rows2("类别").ToString & ")"))
@@ -45,7 +45,7 @@ Public Class ProductOutManage
 
         CreatorComboBox.Items.Clear()
         If Obj.OpenDB = True Then
-            Dim Ds2 As DataSet = Obj.GetDateSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
+            Dim Ds2 As DataSet = Obj.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.MyName as 名称,B.ClassName as 类别 from UserMain A,UserClass B Where A.ClassID=B.ClassID order by A.ClassID", "Creator")
             Dim Rows2 As DataRow
             For Each Rows2 In Ds2.Tables("Creator").Rows
                 CreatorComboBox.Items.Add(New item(Rows2("用户ID").ToString, Rows2("用户名").ToString & "-" & Rows2("名称").ToString & "(" & Rows2("类别").ToString & ")"))
@@ -62,7 +62,7 @@ Public Class ProductOutManage
     End Sub
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String)
         Dim HeadString As String = HeadStr
-        Dim Ds As DataSet = Obj.GetDateSetNoName(StrSql)
+        Dim Ds As DataSet = Obj.GetDataSetNoName(StrSql)
         Dim Rows As DataTable = Ds.Tables(0)
         If Rows.Rows.Count = 0 Then
             Exit Sub
@@ -170,7 +170,7 @@ Public Class ProductOutManage
 
         Dim obj3 As New ClassData
         If obj3.OpenDB = True Then
-            Dim ds As DataSet = obj3.GetDateSet(StrSql, "ProductOut")
+            Dim ds As DataSet = obj3.GetDataSet(StrSql, "ProductOut")
             '设置DataGridView的数据源
             ProductOutDataGridView.DataSource = ds.Tables("ProductOut").DefaultView
             obj3.CloseDB()

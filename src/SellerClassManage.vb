@@ -25,7 +25,7 @@ Public Class SellerClassManage
         Dim DS As DataTable
         Dim thisnode As New TreeNode
         Dim i As Integer
-        DS = obj.GetDateSetNoName(StrSql).tables(0)
+        DS = obj.GetDataSetNoName(StrSql).tables(0)
         If DS.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -48,7 +48,7 @@ Public Class SellerClassManage
         Dim headstr2 As String = HeadStr
         Dim StrChar As String
         Dim i As Integer
-        DS = obj.GetDateSetNoName(StrSql).tables(0)
+        DS = obj.GetDataSetNoName(StrSql).tables(0)
         If DS.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -68,7 +68,7 @@ Public Class SellerClassManage
     Private Sub CheckClassTree(ByVal StrSql As String, ByVal ParentID As Integer)
         Dim DS As DataTable
         Dim i As Integer
-        DS = obj.GetDateSetNoName(StrSql).tables(0)
+        DS = obj.GetDataSetNoName(StrSql).tables(0)
         If DS.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -244,7 +244,7 @@ Public Class SellerClassManage
         Dim Cdo As New ClassData
         If Cdo.OpenDB Then
             ' Rows(0) assumes the class in the node's Tag still exists in the table.
-            DS = Cdo.GetDateSetNoName("select * from SellerClass where ClassID=" & Val(ClassTreeView.SelectedNode.Tag)).Tables(0)
+            DS = Cdo.GetDataSetNoName("select * from SellerClass where ClassID=" & Val(ClassTreeView.SelectedNode.Tag)).Tables(0)
             ClassIDTextBox.Text = DS.Rows(0).Item("ClassID").ToString
             ClassComboBox.Text = DS.Rows(0).Item("ParentID").ToString
             ClassNameLabel.Text = DS.Rows(0).Item("ClassName").ToString

@@ -31,7 +31,7 @@ Public Class SellerManage
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
         Dim node As New TreeNode
         Dim rs As DataTable
-        rs = obj.GetDateSetNoName(StrSql).Tables(0)
+        rs = obj.GetDataSetNoName(StrSql).Tables(0)
         If rs.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -58,7 +58,7 @@ Public Class SellerManage
         If MyClassData.OpenDB = True Then
             ' This shows only sellers in exactly the selected class. Sellers in its subclasses are
             ' not included.
-            DS = MyClassData.GetDateSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "Seller")
+            DS = MyClassData.GetDataSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "Seller")
             SellerDataGridView.DataSource = DS.Tables("Seller").DefaultView
             MyClassData.CloseDB()
         End If
@@ -67,7 +67,7 @@ Public Class SellerManage
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String) '加载分类到ComboBox
         Dim head As String = HeadStr
         Dim rs As DataTable
-        rs = obj.GetDateSetNoName(StrSql).Tables(0)
+        rs = obj.GetDataSetNoName(StrSql).Tables(0)
         If rs.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -266,7 +266,7 @@ Public Class SellerManage
         If MyClassData.OpenDB = True Then
             ' The inner join only lists sellers whose ClassID exists in SellerClass. This is the
             ' "显示有效" view.
-            DS = MyClassData.GetDateSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID ", "Seller")
+            DS = MyClassData.GetDataSet("select A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A,SellerClass B Where A.ClassID=B.ClassID ", "Seller")
             SellerDataGridView.DataSource = DS.Tables("Seller").DefaultView
             MyClassData.CloseDB()
         End If
@@ -278,7 +278,7 @@ Public Class SellerManage
         IDTextBox.Text = ""
         If MyClassData.OpenDB = True Then
             ' The left join also lists sellers whose class is missing, with an empty 类别 column.
-            DS = MyClassData.GetDateSet("select distinct A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A left join SellerClass B On A.ClassID=B.ClassID ", "Seller") '加入Distinct命令后可以确保不出现重复值
+            DS = MyClassData.GetDataSet("select distinct A.ID as 代理商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人,A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SellerMain A left join SellerClass B On A.ClassID=B.ClassID ", "Seller") '加入Distinct命令后可以确保不出现重复值
             SellerDataGridView.DataSource = DS.Tables("Seller").DefaultView
             MyClassData.CloseDB()
         End If

@@ -30,7 +30,7 @@ Public Class SupplierClassManage
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
         Dim NewNode As New TreeNode
         Dim MyTable As DataTable
-        MyTable = obj.GetDateSetNoName(StrSql).tables(0)
+        MyTable = obj.GetDataSetNoName(StrSql).tables(0)
         If MyTable.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -58,7 +58,7 @@ Public Class SupplierClassManage
         Dim HeadStr0 As String
         Dim TempStr As String
         HeadStr0 = HeadStr
-        MyTable = obj.GetDateSetNoName(StrSql).tables(0)
+        MyTable = obj.GetDataSetNoName(StrSql).tables(0)
         If MyTable.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -82,7 +82,7 @@ Public Class SupplierClassManage
     ''' </summary>
     Private Sub CheckClassTree(ByVal StrSql As String, ByVal ParentID As Integer)
         Dim MyTable As DataTable
-        MyTable = obj.GetDateSetNoName(StrSql).tables(0)
+        MyTable = obj.GetDataSetNoName(StrSql).tables(0)
         If MyTable.Rows.Count = 0 Then '节点为空
             Exit Sub
         End If
@@ -248,7 +248,7 @@ Public Class SupplierClassManage
         Dim MyTable As DataTable
         Dim myobj As New ClassData
         If myobj.OpenDB = True Then
-            MyTable = myobj.GetDateSetNoName("select * from SupplierClass where ClassID=" & Val(ClassTreeView.SelectedNode.Tag)).Tables(0)
+            MyTable = myobj.GetDataSetNoName("select * from SupplierClass where ClassID=" & Val(ClassTreeView.SelectedNode.Tag)).Tables(0)
             ClassIDTextBox.Text = MyTable.Rows(0)("ClassID").ToString
             ' This only shows the parent ID as text; SelectedIndex stays -1 until the user picks
             ' an item.

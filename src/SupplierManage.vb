@@ -36,7 +36,7 @@ Public Class SupplierManage
         Dim subTable As DataTable      '子结点
         Dim subNode As New TreeNode    '临时结点
 
-        subTable = obj.GetDateSetNoName(StrSql).Tables(0)   '用户表
+        subTable = obj.GetDataSetNoName(StrSql).Tables(0)   '用户表
         ' A class with no children ends the recursion here. ParentID links must form a tree; a
         ' cycle would recurse without end.
         If subTable.Rows.Count = 0 Then Return
@@ -62,7 +62,7 @@ Public Class SupplierManage
         If obj.OpenDB() = True Then
             ' The node Tag holds ClassID as text. This lists only suppliers filed directly under
             ' that class, not under its subclasses.
-            myRecordset = obj.GetDateSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
+            myRecordset = obj.GetDataSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID " _
             & "And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag) & "", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
@@ -77,7 +77,7 @@ Public Class SupplierManage
         Dim HeadTmp As String          '级数
 
         HeadTmp = HeadStr
-        subTable = obj.GetDateSetNoName(StrSql).Tables(0)   '用户表
+        subTable = obj.GetDataSetNoName(StrSql).Tables(0)   '用户表
         If subTable.Rows.Count = 0 Then Return
         For i = 0 To subTable.Rows.Count - 1
             If i = subTable.Rows.Count - 1 Then
@@ -266,7 +266,7 @@ Public Class SupplierManage
         ' Clearing the ID forces a fresh row pick before Change or Delete after the list reloads.
         IDTextBox.Text = ""
         If obj.OpenDB() = True Then
-            myRecordset = obj.GetDateSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
+            myRecordset = obj.GetDataSet("select A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A,SupplierClass B Where A.ClassID=B.ClassID ", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
             obj.CloseDB()
@@ -282,7 +282,7 @@ Public Class SupplierManage
         Dim myRecordset As DataSet
         IDTextBox.Text = ""
         If obj.OpenDB() = True Then
-            myRecordset = obj.GetDateSet("select distinct A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
+            myRecordset = obj.GetDataSet("select distinct A.ID as 供应商ID,A.MyName as 名称,B.ClassName as 类别,A.UserLevel as 等级,A.ContactName as 联系人," _
             & "A.Telephone as 电话,A.Area as 区域,A.Address as 地址,A.MyDescribe as 其它 from SupplierMain A left join SupplierClass B On A.ClassID=B.ClassID ", "Seller")
             SupplierDataGridView.DataSource = myRecordset.Tables("Seller").DefaultView
             obj.CloseDB()

@@ -32,25 +32,25 @@ Public Class UserClassManage
     ''' node's Tag holds its ClassID as text, which AfterSelect reads back with Val.
     ''' </summary>
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
-        Dim DateSet As DataTable
+        Dim ClassTable As DataTable
         Dim node_c As TreeNode
 
         node_c = New TreeNode
 
-        DateSet = obj.GetDateSetNoName(StrSql).Tables(0)
+        ClassTable = obj.GetDataSetNoName(StrSql).Tables(0)
         ' An empty result is what ends the recursion at a leaf.
-        If DateSet.Rows.Count = 0 Then Exit Sub
-        For i = 0 To DateSet.Rows.Count - 1
+        If ClassTable.Rows.Count = 0 Then Exit Sub
+        For i = 0 To ClassTable.Rows.Count - 1
             If TTnode Is Nothing Then
-                node_c = ClassTreeView.Nodes.Add(DateSet.Rows(i).Item("ClassName").ToString())
-                node_c.Tag = DateSet.Rows(i).Item("ClassID").ToString()
+                node_c = ClassTreeView.Nodes.Add(ClassTable.Rows(i).Item("ClassName").ToString())
+                node_c.Tag = ClassTable.Rows(i).Item("ClassID").ToString()
 
 
-                LoadClassTreeView("select * from UserClass where ParentID=" & Val(DateSet.Rows(i).Item("ClassID").ToString()), node_c)
+                LoadClassTreeView("select * from UserClass where ParentID=" & Val(ClassTable.Rows(i).Item("ClassID").ToString()), node_c)
             Else
-                node_c = TTnode.Nodes.Add(DateSet.Rows(i).Item("ClassName").ToString())
-                node_c.Tag = DateSet.Rows(i).Item("ClassID").ToString()
-                LoadClassTreeView("select * from UserClass where ParentID=" & Val(DateSet.Rows(i).Item("ClassID").ToString()), node_c)
+                node_c = TTnode.Nodes.Add(ClassTable.Rows(i).Item("ClassName").ToString())
+                node_c.Tag = ClassTable.Rows(i).Item("ClassID").ToString()
+                LoadClassTreeView("select * from UserClass where ParentID=" & Val(ClassTable.Rows(i).Item("ClassID").ToString()), node_c)
                 ' Expands each parent so newly loaded children are visible.
                 TTnode.Expand()
             End If
@@ -62,14 +62,14 @@ Public Class UserClassManage
     ''' Z under X give "┣X", "┃┗Z", "┗Y".
     ''' </summary>
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String)
-        Dim DateSet As DataTable
+        Dim ClassTable As DataTable
         Dim TempStr, HeadStr2 As String
         Dim i As Integer
         HeadStr2 = HeadStr
-        DateSet = obj.GetDateSetNoName(StrSql).Tables(0)
-        If DateSet.Rows.Count = 0 Then Exit Sub
-        For i = 0 To DateSet.Rows.Count - 1
-            If i = DateSet.Rows.Count - 1 Then
+        ClassTable = obj.GetDataSetNoName(StrSql).Tables(0)
+        If ClassTable.Rows.Count = 0 Then Exit Sub
+        For i = 0 To ClassTable.Rows.Count - 1
+            If i = ClassTable.Rows.Count - 1 Then
                 TempStr = "┗"
                 HeadStr2 = HeadStr & "  "
 
@@ -78,8 +78,8 @@ Public Class UserClassManage
                 TempStr = "┣"
                 HeadStr2 = HeadStr & "┃"
             End If
-            ClassComboBox.Items.Add(New item(DateSet.Rows(i).Item("ClassID").ToString(), HeadStr & TempStr & DateSet.Rows(i).Item("ClassName").ToString()))
-            LoadClassComboBox("select * from UserClass where ParentID=" & Val(DateSet.Rows(i).Item("ClassID").ToString()), HeadStr2)
+            ClassComboBox.Items.Add(New item(ClassTable.Rows(i).Item("ClassID").ToString(), HeadStr & TempStr & ClassTable.Rows(i).Item("ClassName").ToString()))
+            LoadClassComboBox("select * from UserClass where ParentID=" & Val(ClassTable.Rows(i).Item("ClassID").ToString()), HeadStr2)
         Next
 
     End Sub
@@ -90,18 +90,18 @@ Public Class UserClassManage
     ''' current level; callers must read the flag, not rely on an early return.
     ''' </summary>
     Private Sub CheckClassTree(ByVal StrSql As String, ByVal ParentID As Integer)
-        Dim DateSet As DataTable
+        Dim ClassTable As DataTable
         Dim i As Integer
 
 
-        DateSet = obj.GetDateSetNoName(StrSql).Tables(0)
-        If DateSet.Rows.Count = 0 Then Exit Sub
-        For i = 0 To DateSet.Rows.Count - 1
-            If Val(DateSet.Rows(i).Item("ClassID").ToString()) = ParentID Then
+        ClassTable = obj.GetDataSetNoName(StrSql).Tables(0)
+        If ClassTable.Rows.Count = 0 Then Exit Sub
+        For i = 0 To ClassTable.Rows.Count - 1
+            If Val(ClassTable.Rows(i).Item("ClassID").ToString()) = ParentID Then
                 IsCheckClassTree = False
                 Exit Sub
             End If
-            CheckClassTree("select * from UserClass where ParentID=" & Val(DateSet.Rows(i).Item("ClassID").ToString()), ParentID)
+            CheckClassTree("select * from UserClass where ParentID=" & Val(ClassTable.Rows(i).Item("ClassID").ToString()), ParentID)
 
         Next
 
@@ -292,7 +292,7 @@ Public Class UserClassManage
         Dim Sclass As New ClassData
         If Sclass.OpenDB Then
             str = "select * from UserClass where ClassID=" & Val(ClassTreeView.SelectedNode.Tag)
-            DataSet = Sclass.GetDateSetNoName(str).Tables(0)
+            DataSet = Sclass.GetDataSetNoName(str).Tables(0)
             ClassIDTextBox.Text = DataSet.Rows(0).Item("ClassID").ToString()
             ClassComboBox.Text = DataSet.Rows(0).Item("ParentID").ToString()
             ParentIDTextBox.Text = DataSet.Rows(0).Item("ParentID").ToString()

@@ -26,7 +26,7 @@ Public Class UserManage
     Private Sub LoadClassTreeView(ByVal StrSql As String, ByVal TTnode As TreeNode)
         Dim tempNode As New TreeNode
         Dim dt As DataTable
-        dt = obj.GetDateSetNoName(StrSql).Tables(0)
+        dt = obj.GetDataSetNoName(StrSql).Tables(0)
         If dt.Rows.Count = 0 Then
             Exit Sub
         Else
@@ -54,7 +54,7 @@ Public Class UserManage
         Dim obj As New ClassData
         If obj.OpenDB Then
             Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDateSet("select A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "User")
+            ProductDataSet = obj.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "User")
             UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
@@ -64,7 +64,7 @@ Public Class UserManage
         Dim tempNode As String
         tempNode = HeadStr
         Dim dt As DataTable
-        dt = obj.GetDateSetNoName(StrSql).Tables(0)
+        dt = obj.GetDataSetNoName(StrSql).Tables(0)
         If dt.Rows.Count = 0 Then
             Exit Sub
         Else
@@ -283,7 +283,7 @@ Public Class UserManage
         IDTextBox.Text = ""
         If obj.OpenDB Then
             Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDateSet("select  A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID ", "User")
+            ProductDataSet = obj.GetDataSet("select  A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID ", "User")
             UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
@@ -294,7 +294,7 @@ Public Class UserManage
         IDTextBox.Text = ""
         If obj.OpenDB Then
             Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDateSet("select distinct A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A left join UserClass B On A.ClassID=B.ClassID ", "User")
+            ProductDataSet = obj.GetDataSet("select distinct A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A left join UserClass B On A.ClassID=B.ClassID ", "User")
             UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If

@@ -86,7 +86,7 @@ Public Module MasterData
     Public Function Rows(ByVal Sql As String) As IEnumerable(Of String)
         Dim Data As New CydeVik.ClassData
         Data.OpenDB()
-        Rows = Data.GetDateSetNoName(Sql).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join("/", r.ItemArray)).ToList
+        Rows = Data.GetDataSetNoName(Sql).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join("/", r.ItemArray)).ToList
         Data.CloseDB()
     End Function
 End Module
