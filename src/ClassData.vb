@@ -227,7 +227,7 @@ Public Class ClassData
     '得到指定查询SQL命令的Data_set
     Public Function GetDataSet(ByVal sSql As String, ByVal strDataSetName As String) As DataSet
         Dim mDataSet As New DataSet
-        Dim mAdapter As New OleDb.OleDbDataAdapter
+        Dim mAdapter As OleDb.OleDbDataAdapter
         mAdapter = GetDataAdapter(sSql)
         ' strDataSetName names the filled table, not the DataSet.
         mAdapter.Fill(mDataSet, strDataSetName)
@@ -237,7 +237,7 @@ Public Class ClassData
     '得到没有设定dataset的数据集
     Public Function GetDataSetNoName(ByVal sSql As String) As DataSet
         Dim mDataSet As New DataSet
-        Dim mAdapter As New OleDb.OleDbDataAdapter
+        Dim mAdapter As OleDb.OleDbDataAdapter
         mAdapter = GetDataAdapter(sSql)
         ' The filled table gets the default name "Table".
         mAdapter.Fill(mDataSet)
@@ -247,7 +247,6 @@ Public Class ClassData
     Public Function ExecuteCommandEx(ByVal sSql As String, ByVal ParamArray mPars() As OleDb.OleDbParameter) As Boolean
         Dim mCommand As OleDb.OleDbCommand
         Dim i As Integer
-        Dim aErr As OleDb.OleDbException
         mCommand = New OleDb.OleDbCommand(sSql, m_Connection, m_Connection.BeginTransaction)
         Try
             ' With no parameters, UBound is -1 and the loop is skipped. OleDb binds parameters by
@@ -260,8 +259,7 @@ Public Class ClassData
             Return True
         Catch err As OleDb.OleDbException
             '错误处理
-            aErr = err
-            ErrorMessage(aErr, "数据库", "DBA")
+            ErrorMessage(err, "数据库", "DBA")
             If mCommand.Transaction IsNot Nothing AndAlso mCommand.Transaction.Connection IsNot Nothing Then mCommand.Transaction.Rollback()
             ExecuteCommandEx = False
             Return False

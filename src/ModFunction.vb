@@ -64,11 +64,9 @@ Module ModFunction
     End Function
 
     Public Function PrintStringFormat(ByVal LineIndex As Integer, ByVal str As String, ByVal FormatLength As Integer, ByVal LineType As Integer) As String
-        Dim b, a As Integer
-        Dim strCount1, strCount2, strMsg As String
+        Dim strCount1, strCount2 As String
         strCount1 = ""
         strCount2 = ""
-        strMsg = ""
         Select Case LineType
             Case 0
             Case 1
@@ -115,10 +113,6 @@ Module ModFunction
     Public Function StrLen(ByVal strtxt As String)
         Dim i, strLength As Integer
         Dim strchar As Char
-        Dim tstr As String
-        Dim strtest As String
-        Dim tstrlen As Integer
-        tstrlen = 0
         i = 0
         strLength = 0
         If Len(strtxt) Then
@@ -184,7 +178,7 @@ Module ModFunction
         If Num.ToString.Length >= 14 And (10000000000 - Math.Abs(Num)) <= 0 Then
             Return "数据过大，转换失败"
         End If
-        If InNumFormat(Num) < 0 Then
+        If Num < 0 Then
             Return "负" & Currency.ConvertToCapsString(Math.Abs(Num))
         Else
             Return Currency.ConvertToCapsString(Num)
@@ -205,15 +199,12 @@ Module ModFunction
     End Function
     Public Function CompanyDescribeFormat(ByVal CompanyDescribeString As String) As String
         Dim k, j As Integer
-        k = 0
         Dim strResult As String
         Dim strCount2 As String
         Dim strCount3 As String
         strResult = ""
         strCount2 = ""
         strCount3 = ""
-        k = 0
-        j = 0
         j = 1
         k = StrLen(CompanyDescribeString)
 
