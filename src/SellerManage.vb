@@ -380,8 +380,8 @@ Public Class SellerManage
         ' the last data row. So myint - 3 equals the data row count: 5 sellers put the footer on
         ' row 8, and 8 - 3 = 5.
         excelapp.Cells(myint, 1) = vbLf & "代理商总数：" & CStr(myint - 3) & " 位 " & vbLf & vbLf & Modcon.CompanyName & "  电话：" & Telephone & " 地址：" & Address & vbLf
-        Dim ps As Object = hdObj.PageSetup  '设置页面
-        ps = Nothing
+        With hdObj.PageSetup  '设置页面
+        End With
         excelapp.Visible = True
     End Sub
 
