@@ -71,21 +71,21 @@ Public Class SellerManage
         If rs.Rows.Count = 0 Then
             Exit Sub
         End If
-        Dim kk As String
+        Dim branchStr As String
         ' The last sibling gets ┗ and passes two spaces down, so its children draw no vertical
         ' line. Other siblings get ┣ and pass ┃ down so the line continues past their children.
         ' For roots A and B, a child of A shows as "┃┗A1".
         For I = 0 To rs.Rows.Count - 1
             If I = rs.Rows.Count - 1 Then
-                kk = "┗"
+                branchStr = "┗"
                 head = HeadStr & "  "
             Else
-                kk = "┣"
+                branchStr = "┣"
                 head = HeadStr & "┃"
             End If
             ' This item uses HeadStr, not head. The extra prefix only applies to the children
             ' loaded by the next call.
-            ClassComboBox.Items.Add(New item(rs.Rows(I)("ClassID").ToString, HeadStr & kk & rs.Rows(I)("ClassName").ToString))
+            ClassComboBox.Items.Add(New item(rs.Rows(I)("ClassID").ToString, HeadStr & branchStr & rs.Rows(I)("ClassName").ToString))
             LoadClassComboBox("select * from SellerClass where ParentID=" & Val(rs.Rows(I)("ClassID").ToString), head)
         Next
     End Sub
