@@ -135,18 +135,18 @@ Public Class SupplierManage
         Dim ItmSub As item
         Dim Sql_Str As String = ""
         Dim ClassID As String = ""
-        Dim SubClassID As String = ""
+        Dim UpdateClassStr As String = ""
         Dim UseLevelTmp As Integer
-        ' With no class picked, an insert uses ClassID 1. An update leaves SubClassID empty, so
+        ' With no class picked, an insert uses ClassID 1. An update leaves UpdateClassStr empty, so
         ' the stored ClassID is not changed.
         If ClassComboBox.SelectedIndex = -1 Then
             ClassID = "1"
-            SubClassID = ""
+            UpdateClassStr = ""
         Else
             ItmSub = TryCast(ClassComboBox.Items.Item(ClassComboBox.SelectedIndex), item)
             If Not ItmSub Is Nothing Then
                 ClassID = ItmSub.value
-                SubClassID = ",ClassID=" & ItmSub.value
+                UpdateClassStr = ",ClassID=" & ItmSub.value
             End If
         End If
         If NameTextBox.Text = "" Then
@@ -165,7 +165,7 @@ Public Class SupplierManage
             & "Values('" & InStringFormat(NameTextBox.Text) & "'," & ClassID & "," & InNumFormat(UseLevelTmp) & ",'" & InStringFormat(AreaTextBox.Text) & "'," _
             & "'" & InStringFormat(ContactNameTextBox.Text) & "','" & InStringFormat(TelephoneTextBox.Text) & "','" & InStringFormat(AddressTextBox.Text) & "','" & InStringFormat(DescribeTextBox.Text) & "') "
         ElseIf buttonMode = "Change" Then
-            Sql_Str = "Update SupplierMain set MyName='" & InStringFormat(NameTextBox.Text) & "'" & SubClassID & ",UserLevel=" & InNumFormat(UseLevelTmp) & _
+            Sql_Str = "Update SupplierMain set MyName='" & InStringFormat(NameTextBox.Text) & "'" & UpdateClassStr & ",UserLevel=" & InNumFormat(UseLevelTmp) & _
             ",Area='" & InStringFormat(AreaTextBox.Text) & "',ContactName='" & InStringFormat(ContactNameTextBox.Text) & "',Telephone='" & InStringFormat(TelephoneTextBox.Text) & "'," _
              & "Address='" & InStringFormat(AddressTextBox.Text) & "',MyDescribe='" & InStringFormat(DescribeTextBox.Text) & "' where ID=" & InNumFormat(Val(IDTextBox.Text)) & " "
         Else
