@@ -302,7 +302,7 @@ Public Class UserManage
 
     Private Sub UserNameTextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles UserNameTextBox.Leave
         Dim reg As New Regex("^[a-zA-Z]{1}([a-zA-Z0-9]|[_]){2,20}$")
-        If Not reg.IsMatch(UserNameTextBox.Text.ToString) Then
+        If Not reg.IsMatch(UserNameTextBox.Text) Then
             MsgBox("英文开头,3-20位英文和数字或下划线!")
             UserNameTextBox.Focus()
         End If
@@ -310,7 +310,7 @@ Public Class UserManage
 
     Private Sub PasswordTextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasswordTextBox.Leave
         Dim reg As New Regex("^[a-zA-Z0-9]{3,20}$")
-        If Not reg.IsMatch(PasswordTextBox.Text.ToString) Then
+        If Not reg.IsMatch(PasswordTextBox.Text) Then
             MsgBox("3-20位英文数字或下划线!")
             PasswordTextBox.Focus()
         End If
@@ -376,7 +376,7 @@ Public Class UserManage
             coltitle = coltitle + 1
             i = 0
             For i = 0 To cols - 1
-                xlApp.Cells(coltitle, i + 1) = CStr(UserDataGridView.Rows(j).Cells(i).Value.ToString())
+                xlApp.Cells(coltitle, i + 1) = UserDataGridView.Rows(j).Cells(i).Value.ToString()
             Next
             xlSheets.Range(xlSheets.Cells(coltitle, 1), xlSheets.Cells(coltitle, cols)).Borders.LineStyle = 1
         Next
