@@ -53,9 +53,9 @@ Public Class UserManage
     Private Sub ClassTreeView_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles ClassTreeView.AfterSelect
         Dim obj As New ClassData
         If obj.OpenDB Then
-            Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "User")
-            UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            Dim UserDataSet As DataSet
+            UserDataSet = obj.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "User")
+            UserDataGridView.DataSource = UserDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
     End Sub
@@ -282,9 +282,9 @@ Public Class UserManage
         Dim obj As New ClassData
         IDTextBox.Text = ""
         If obj.OpenDB Then
-            Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDataSet("select  A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID ", "User")
-            UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            Dim UserDataSet As DataSet
+            UserDataSet = obj.GetDataSet("select  A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID ", "User")
+            UserDataGridView.DataSource = UserDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
     End Sub
@@ -293,9 +293,9 @@ Public Class UserManage
         Dim obj As New ClassData
         IDTextBox.Text = ""
         If obj.OpenDB Then
-            Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDataSet("select distinct A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A left join UserClass B On A.ClassID=B.ClassID ", "User")
-            UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            Dim UserDataSet As DataSet
+            UserDataSet = obj.GetDataSet("select distinct A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A left join UserClass B On A.ClassID=B.ClassID ", "User")
+            UserDataGridView.DataSource = UserDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
     End Sub
