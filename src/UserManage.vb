@@ -61,8 +61,8 @@ Public Class UserManage
     End Sub
 
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String)
-        Dim tempNode As String
-        tempNode = HeadStr
+        Dim head As String
+        head = HeadStr
         Dim dt As DataTable
         dt = obj.GetDataSetNoName(StrSql).Tables(0)
         If dt.Rows.Count = 0 Then
@@ -74,15 +74,15 @@ Public Class UserManage
 
                 If i = dt.Rows.Count - 1 Then
                     branchStr = "┗"
-                    tempNode = HeadStr & "  "
+                    head = HeadStr & "  "
                 Else
                     branchStr = "┣"
-                    tempNode = HeadStr & "┃"
+                    head = HeadStr & "┃"
                 End If
 
                 ClassComboBox.Items.Add(New item(dt.Rows(i).Item("ClassID").ToString, HeadStr & branchStr & dt.Rows(i).Item("ClassName").ToString))
 
-                LoadClassComboBox("select * from UserClass where ParentID=" & Val(dt.Rows(i).Item("ClassID").ToString), tempNode)
+                LoadClassComboBox("select * from UserClass where ParentID=" & Val(dt.Rows(i).Item("ClassID").ToString), head)
             Next
 
         End If
