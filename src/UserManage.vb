@@ -327,24 +327,24 @@ Public Class UserManage
 
     Public Sub UserExcel()
         Dim xlApp, xlBooks, xlSheets
-        Dim cols As Integer, rows As Integer, coltitle As Integer
+        Dim cols As Integer, rows As Integer, currentRow As Integer
         Dim i As Integer, Str As String
         xlApp = CreateObject("Excel.Application")
         xlApp.visible = True
         cols = UserDataGridView.Columns.Count
         rows = UserDataGridView.Rows.Count
-        coltitle = 1
+        currentRow = 1
         i = 0
         xlBooks = xlApp.Workbooks.Add
         xlBooks.Application.ActiveWindow.Caption = Modcon.CompanyName & "用户表" & Now.ToString("yyyyMMdd")
         xlSheets = xlBooks.Worksheets("sheet1")
         '标题行
         With xlSheets
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Select()
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Name = "黑体"
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Bold = True
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Borders.LineStyle = 1
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).RowHeight = 60
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Select()
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Name = "黑体"
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Bold = True
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Borders.LineStyle = 1
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).RowHeight = 60
         End With
         With xlApp.Selection
             .HorizontalAlignment = -4108
@@ -358,36 +358,36 @@ Public Class UserManage
             .MergeCells = True
         End With
         Str = "" & Modcon.CompanyName & "用户表（日期：" & Now.ToString("yyyy-MM-dd") & "）" & vbLf
-        xlApp.Cells(coltitle, 1) = Str
-        coltitle = coltitle + 1
+        xlApp.Cells(currentRow, 1) = Str
+        currentRow = currentRow + 1
         For i = 0 To cols - 1
-            xlApp.Cells(coltitle, i + 1) = UserDataGridView.Columns(i).HeaderText
+            xlApp.Cells(currentRow, i + 1) = UserDataGridView.Columns(i).HeaderText
         Next
         '列标题行
         With xlSheets
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Name = "黑体"
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Bold = True
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Borders.LineStyle = 1
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).ColumnWidth = 15
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Name = "黑体"
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Bold = True
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Borders.LineStyle = 1
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).ColumnWidth = 15
         End With
         '用户明细部分
         Dim j As Integer
         For j = 0 To rows - 1
-            coltitle = coltitle + 1
+            currentRow = currentRow + 1
             i = 0
             For i = 0 To cols - 1
-                xlApp.Cells(coltitle, i + 1) = UserDataGridView.Rows(j).Cells(i).Value.ToString()
+                xlApp.Cells(currentRow, i + 1) = UserDataGridView.Rows(j).Cells(i).Value.ToString()
             Next
-            xlSheets.Range(xlSheets.Cells(coltitle, 1), xlSheets.Cells(coltitle, cols)).Borders.LineStyle = 1
+            xlSheets.Range(xlSheets.Cells(currentRow, 1), xlSheets.Cells(currentRow, cols)).Borders.LineStyle = 1
         Next
-        coltitle = coltitle + 1
+        currentRow = currentRow + 1
         '合计部分
         With xlSheets
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Select()
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Name = "黑体"
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Bold = True
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Borders.LineStyle = 1
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).RowHeight = 50
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Select()
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Name = "黑体"
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Bold = True
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Borders.LineStyle = 1
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).RowHeight = 50
         End With
         With xlApp.Selection
             .HorizontalAlignment = -4108
@@ -400,7 +400,7 @@ Public Class UserManage
             .ReadingOrder = -5002
             .MergeCells = True
         End With
-        xlApp.Cells(coltitle, 1) = vbLf & "用户总数：" & CStr(coltitle - 3) & " 位 " & vbLf & vbLf & Modcon.CompanyName & "  电话：" & Telephone & " 地址：" & Address & vbLf
+        xlApp.Cells(currentRow, 1) = vbLf & "用户总数：" & CStr(currentRow - 3) & " 位 " & vbLf & vbLf & Modcon.CompanyName & "  电话：" & Telephone & " 地址：" & Address & vbLf
         With xlSheets.PageSetup
         End With
         xlApp.Visible = True
