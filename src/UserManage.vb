@@ -53,16 +53,16 @@ Public Class UserManage
     Private Sub ClassTreeView_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles ClassTreeView.AfterSelect
         Dim obj As New ClassData
         If obj.OpenDB Then
-            Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "User")
-            UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            Dim UserDataSet As DataSet
+            UserDataSet = obj.GetDataSet("select A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID And A.ClassID=" & Val(ClassTreeView.SelectedNode.Tag), "User")
+            UserDataGridView.DataSource = UserDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
     End Sub
 
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String)
-        Dim tempNode As String
-        tempNode = HeadStr
+        Dim head As String
+        head = HeadStr
         Dim dt As DataTable
         dt = obj.GetDataSetNoName(StrSql).Tables(0)
         If dt.Rows.Count = 0 Then
@@ -74,15 +74,15 @@ Public Class UserManage
 
                 If i = dt.Rows.Count - 1 Then
                     branchStr = "┗"
-                    tempNode = HeadStr & "  "
+                    head = HeadStr & "  "
                 Else
                     branchStr = "┣"
-                    tempNode = HeadStr & "┃"
+                    head = HeadStr & "┃"
                 End If
 
                 ClassComboBox.Items.Add(New item(dt.Rows(i).Item("ClassID").ToString, HeadStr & branchStr & dt.Rows(i).Item("ClassName").ToString))
 
-                LoadClassComboBox("select * from UserClass where ParentID=" & Val(dt.Rows(i).Item("ClassID").ToString), tempNode)
+                LoadClassComboBox("select * from UserClass where ParentID=" & Val(dt.Rows(i).Item("ClassID").ToString), head)
             Next
 
         End If
@@ -282,9 +282,9 @@ Public Class UserManage
         Dim obj As New ClassData
         IDTextBox.Text = ""
         If obj.OpenDB Then
-            Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDataSet("select  A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID ", "User")
-            UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            Dim UserDataSet As DataSet
+            UserDataSet = obj.GetDataSet("select  A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A,UserClass B Where A.ClassID=B.ClassID ", "User")
+            UserDataGridView.DataSource = UserDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
     End Sub
@@ -293,16 +293,16 @@ Public Class UserManage
         Dim obj As New ClassData
         IDTextBox.Text = ""
         If obj.OpenDB Then
-            Dim ProductDataSet As DataSet
-            ProductDataSet = obj.GetDataSet("select distinct A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A left join UserClass B On A.ClassID=B.ClassID ", "User")
-            UserDataGridView.DataSource = ProductDataSet.Tables("User").DefaultView
+            Dim UserDataSet As DataSet
+            UserDataSet = obj.GetDataSet("select distinct A.ID as 用户ID,A.UserName as 用户名,A.UserPassWord as 用户密码,A.MyName as 真实姓名,B.ClassName as 类别,A.UserLevel as 等级,A.Telephone as 电话,A.Address as 地址 from UserMain A left join UserClass B On A.ClassID=B.ClassID ", "User")
+            UserDataGridView.DataSource = UserDataSet.Tables("User").DefaultView
             obj.CloseDB()
         End If
     End Sub
 
     Private Sub UserNameTextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles UserNameTextBox.Leave
         Dim reg As New Regex("^[a-zA-Z]{1}([a-zA-Z0-9]|[_]){2,20}$")
-        If Not reg.IsMatch(UserNameTextBox.Text.ToString) Then
+        If Not reg.IsMatch(UserNameTextBox.Text) Then
             MsgBox("英文开头,3-20位英文和数字或下划线!")
             UserNameTextBox.Focus()
         End If
@@ -310,7 +310,7 @@ Public Class UserManage
 
     Private Sub PasswordTextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasswordTextBox.Leave
         Dim reg As New Regex("^[a-zA-Z0-9]{3,20}$")
-        If Not reg.IsMatch(PasswordTextBox.Text.ToString) Then
+        If Not reg.IsMatch(PasswordTextBox.Text) Then
             MsgBox("3-20位英文数字或下划线!")
             PasswordTextBox.Focus()
         End If
@@ -327,24 +327,24 @@ Public Class UserManage
 
     Public Sub UserExcel()
         Dim xlApp, xlBooks, xlSheets
-        Dim cols As Integer, rows As Integer, coltitle As Integer
+        Dim cols As Integer, rows As Integer, currentRow As Integer
         Dim i As Integer, Str As String
         xlApp = CreateObject("Excel.Application")
         xlApp.visible = True
         cols = UserDataGridView.Columns.Count
         rows = UserDataGridView.Rows.Count
-        coltitle = 1
+        currentRow = 1
         i = 0
         xlBooks = xlApp.Workbooks.Add
         xlBooks.Application.ActiveWindow.Caption = Modcon.CompanyName & "用户表" & Now.ToString("yyyyMMdd")
         xlSheets = xlBooks.Worksheets("sheet1")
         '标题行
         With xlSheets
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Select()
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Name = "黑体"
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Bold = True
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Borders.LineStyle = 1
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).RowHeight = 60
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Select()
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Name = "黑体"
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Bold = True
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Borders.LineStyle = 1
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).RowHeight = 60
         End With
         With xlApp.Selection
             .HorizontalAlignment = -4108
@@ -358,36 +358,36 @@ Public Class UserManage
             .MergeCells = True
         End With
         Str = "" & Modcon.CompanyName & "用户表（日期：" & Now.ToString("yyyy-MM-dd") & "）" & vbLf
-        xlApp.Cells(coltitle, 1) = Str
-        coltitle = coltitle + 1
+        xlApp.Cells(currentRow, 1) = Str
+        currentRow = currentRow + 1
         For i = 0 To cols - 1
-            xlApp.Cells(coltitle, i + 1) = UserDataGridView.Columns(i).HeaderText
+            xlApp.Cells(currentRow, i + 1) = UserDataGridView.Columns(i).HeaderText
         Next
         '列标题行
         With xlSheets
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Name = "黑体"
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Bold = True
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Borders.LineStyle = 1
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).ColumnWidth = 15
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Name = "黑体"
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Bold = True
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Borders.LineStyle = 1
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).ColumnWidth = 15
         End With
         '用户明细部分
         Dim j As Integer
         For j = 0 To rows - 1
-            coltitle = coltitle + 1
+            currentRow = currentRow + 1
             i = 0
             For i = 0 To cols - 1
-                xlApp.Cells(coltitle, i + 1) = CStr(UserDataGridView.Rows(j).Cells(i).Value.ToString())
+                xlApp.Cells(currentRow, i + 1) = UserDataGridView.Rows(j).Cells(i).Value.ToString()
             Next
-            xlSheets.Range(xlSheets.Cells(coltitle, 1), xlSheets.Cells(coltitle, cols)).Borders.LineStyle = 1
+            xlSheets.Range(xlSheets.Cells(currentRow, 1), xlSheets.Cells(currentRow, cols)).Borders.LineStyle = 1
         Next
-        coltitle = coltitle + 1
+        currentRow = currentRow + 1
         '合计部分
         With xlSheets
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Select()
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Name = "黑体"
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Font.Bold = True
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).Borders.LineStyle = 1
-            .Range(.Cells(coltitle, 1), .Cells(coltitle, cols)).RowHeight = 50
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Select()
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Name = "黑体"
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Font.Bold = True
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).Borders.LineStyle = 1
+            .Range(.Cells(currentRow, 1), .Cells(currentRow, cols)).RowHeight = 50
         End With
         With xlApp.Selection
             .HorizontalAlignment = -4108
@@ -400,7 +400,7 @@ Public Class UserManage
             .ReadingOrder = -5002
             .MergeCells = True
         End With
-        xlApp.Cells(coltitle, 1) = vbLf & "用户总数：" & CStr(coltitle - 3) & " 位 " & vbLf & vbLf & Modcon.CompanyName & "  电话：" & Telephone & " 地址：" & Address & vbLf
+        xlApp.Cells(currentRow, 1) = vbLf & "用户总数：" & CStr(currentRow - 3) & " 位 " & vbLf & vbLf & Modcon.CompanyName & "  电话：" & Telephone & " 地址：" & Address & vbLf
         With xlSheets.PageSetup
         End With
         xlApp.Visible = True
