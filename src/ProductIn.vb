@@ -354,7 +354,7 @@ MiarcCode:
     End Sub
 
 
-    Private Sub PriceInTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByPriceInTextBox1.KeyPress, ByPriceInTextBox2.KeyPress
+    Private Sub ByPriceInTextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByPriceInTextBox1.KeyPress, ByPriceInTextBox2.KeyPress
         e.Handled = True
         ' The pattern matches a single digit or a dot. A dot is refused when the box is empty or
         ' already holds one, and backspace (8) is allowed.
@@ -365,7 +365,7 @@ MiarcCode:
         End If
     End Sub
 
-    Private Sub BarcodeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByBarcodeTextBox.KeyPress
+    Private Sub ByBarcodeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByBarcodeTextBox.KeyPress
         e.Handled = True
         ' Only letters, digits and backspace are typed into the box. Enter adds the product whose
         ' barcode matches exactly.
@@ -381,7 +381,7 @@ MiarcCode:
         End If
     End Sub
 
-    Private Sub BarcodeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ByBarcodeTextBox.TextChanged
+    Private Sub ByBarcodeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ByBarcodeTextBox.TextChanged
         Dim MyData As DataSet
         Dim TClass As ClassData
         TClass = New ClassData
