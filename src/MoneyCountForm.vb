@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
 Public Class MoneyCountForm
 
-    Private Sub MoneyCount_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub MoneyCountForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Here sender is this form, set late-bound to half-width input.
         sender.ImeMode = ImeMode.OnHalf
         Me.MoneyCountTextBox.ReadOnly = True
