@@ -36,10 +36,10 @@ Public Class ProductIn
         If ByClassCheckBox.Checked = True Then
             ' With no category node selected, the category filter is skipped instead of failing on
             ' a missing Tag.
-            If ClassTreeView.SelectedNode Is Nothing Then GoTo MiarcCode
+            If ClassTreeView.SelectedNode Is Nothing Then GoTo ByNameFilter
             StrSql = StrSql & " And A.ClassID=" & InNumFormat(Val(ClassTreeView.SelectedNode.Tag))
         End If
-MiarcCode:
+ByNameFilter:
         If ByNameCheckBox.Checked = True Then
             Dim KWords() As String
             Dim TSql As String = ""
@@ -695,9 +695,9 @@ MiarcCode:
         End If
         MyApp.Cells(RR, 1) = ProductCountLabel.Text & vbLf & "白单(存根)          红单(客户)          黄单(回单)" & vbLf & "打单员：" & CreatorName & " 业务员：_____ 仓管员：_____ 检货员：_____ (收/发)货员：_____" & vbLf & "  电话：" & Telephone & "  传真：" & Facsimile & " 地址：" & Address & vbLf & CompanyDescribeFormat(Describe)
 
-        Dim A3 As Object = objWorkSheet.PageSetup
+        Dim PageSetup As Object = objWorkSheet.PageSetup
 
-        A3 = Nothing
+        PageSetup = Nothing
 
         MyApp.Visible = True
 
@@ -706,7 +706,7 @@ MiarcCode:
 
     Public Function ProductListPrint() As Boolean
         Dim TitleRowNum As Integer = 1
-        Dim TileStr As String = ""
+        Dim TitleStr As String = ""
         Dim TitleStr1 As String = ""
         Dim TitleStr2 As String = ""
         Dim BodyStr As String = ""
@@ -727,7 +727,7 @@ MiarcCode:
             End If
         End If
 
-        TileStr = Modcon.CompanyName & "入库单"
+        TitleStr = Modcon.CompanyName & "入库单"
 
         TitleRowNum1 = 2
         TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
@@ -742,7 +742,7 @@ MiarcCode:
                     StrSql = "select * From SupplierMain where ID=" & CInt(item.value) & ""
                     MyDataReader = TClass.GetDataReader(StrSql)
                     If MyDataReader.Read Then
-                        TileStr = Modcon.CompanyName & "入库单"
+                        TitleStr = Modcon.CompanyName & "入库单"
                         TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         TitleStr1 = TitleStr1 & "    供应商：" & MyDataReader("MyName").ToString & " 联系人：" & MyDataReader("ContactName").ToString & " 客户电话：" & MyDataReader("Telephone").ToString & " 地址：" & MyDataReader("Address").ToString & vbLf
                     End If
@@ -761,7 +761,7 @@ MiarcCode:
 
             ' The document receives the entry grid and PLID, so the printed number is whatever
             ' PLID holds at this moment.
-            Dim document As StringPrintDocument = New StringPrintDocument(TileStr, TitleRowNum1, TitleStr1, TitleRowNum2, BodyStr, BodyRowNum, FooterStr2, FooterRowNum2, FooterStr1, FooterRowNum1, TitleStr2, BottomRowNum, ProductInDataGridView, TitleRowNum, PLID)
+            Dim document As StringPrintDocument = New StringPrintDocument(TitleStr, TitleRowNum1, TitleStr1, TitleRowNum2, BodyStr, BodyRowNum, FooterStr2, FooterRowNum2, FooterStr1, FooterRowNum1, TitleStr2, BottomRowNum, ProductInDataGridView, TitleRowNum, PLID)
             If storedPageSettings IsNot Nothing Then
                 document.DefaultPageSettings = storedPageSettings
             End If
