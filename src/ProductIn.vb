@@ -441,14 +441,14 @@ ByNameFilter:
     Public Sub BarCodeAddProduct()
         Dim MyDataReader As OleDbDataReader
         Dim StrSql As Object
-        Dim ProductAccessPrice As Double = 0
+        Dim ProductPrice As Double = 0
         Dim TClass As New ClassData
         StrSql = " select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.Barcode = '" & ByBarcodeTextBox.Text.Trim.Replace("'", "''") & "'"
         If TClass.OpenDB Then
             MyDataReader = TClass.GetDataReader(StrSql)
             If MyDataReader.Read Then
-                ProductAccessPrice = CDbl(MyDataReader("进货价"))
-                If ProductAccessPrice <= 0 Then
+                ProductPrice = CDbl(MyDataReader("进货价"))
+                If ProductPrice <= 0 Then
                     If MessageBox.Show("该商品价格不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then MyDataReader.Close() : TClass.CloseDB() : Exit Sub
                 End If
                 Dim DataRow As New DataGridViewRow
@@ -457,7 +457,7 @@ ByNameFilter:
                 DataRow.Cells(1).Value = MyDataReader("产品名称")
                 DataRow.Cells(2).Value = MyDataReader("类别")
                 DataRow.Cells(3).Value = MyDataReader("品牌") & " " & MyDataReader("型号") & " " & MyDataReader("规格")
-                DataRow.Cells(4).Value = ProductAccessPrice
+                DataRow.Cells(4).Value = ProductPrice
                 ' A scanned product always enters with quantity 1 at its stored purchase price.
                 DataRow.Cells(5).Value = 1
                 DataRow.Cells(6).Value = MyDataReader("单位")
@@ -794,8 +794,8 @@ ByNameFilter:
 
             Dim printerDialog As New PrintDialog
             printerDialog.Document = document
-            Dim pagesetupdialog As DialogResult = printerDialog.ShowDialog
-            If pagesetupdialog = Windows.Forms.DialogResult.OK Then
+            Dim result As DialogResult = printerDialog.ShowDialog
+            If result = Windows.Forms.DialogResult.OK Then
                 document.Print()
             End If
 
