@@ -771,7 +771,6 @@ ByNameFilter:
             standardMargins.Top = 0
             standardMargins.Bottom = 0
 
-            Dim pd As New Printing.PrintDocument
             ' Margins are zeroed after any stored page settings are applied, so saved margins
             ' never survive.
             document.DefaultPageSettings.Margins = standardMargins
