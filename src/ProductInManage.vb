@@ -439,7 +439,6 @@ Public Class ProductInManage
             Margins.Right = 0
             Margins.Top = 0
             Margins.Bottom = 0
-            Dim MyPrintDocument As New PrintDocument
             MyStringPrintDocument.DefaultPageSettings.Margins = Margins
             Dim MyPageHeight As Integer = ProductInDataGridView.Rows.Count * 25 + TitleStringRows * 25 + LeftStringRows * 25 + RightString_HeadRows * 25 + LeftString_FootRows * 25 + Math.Ceiling(StrLen(Describe) / 80) * 25
             MyPageHeight = Math.Ceiling(MyPageHeight / (595 - 20)) * (595 - 20) '计算垂直的高度
