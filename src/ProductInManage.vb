@@ -312,17 +312,17 @@ Public Class ProductInManage
         Dim cols As Integer ' 有效列数
         Dim rows As Integer ' 有效行数
         Dim nowrow As Integer ' 当前需要写数据的行
-        Dim sql As String
+        Dim ListID As String
         Dim TitleString As String
         cols = ProductInDataGridView.Columns.Count
         rows = ProductInDataGridView.Rows.Count
         nowrow = 1
         j = 0
-        Dim sheet1 As Object
-        sheet1 = m_Xls.Workbooks.Add
-        sheet1.Application.ActiveWindow.Caption = Modcon.CompanyName & "入库单" & Now.ToString("yyyyMMdd")
+        Dim wb As Object
+        wb = m_Xls.Workbooks.Add
+        wb.Application.ActiveWindow.Caption = Modcon.CompanyName & "入库单" & Now.ToString("yyyyMMdd")
         Dim ws As Object
-        ws = sheet1.Worksheets("sheet1")
+        ws = wb.Worksheets("sheet1")
 
         With ws
             .Range(.Cells(nowrow, 1), .Cells(nowrow, cols)).Select()
@@ -343,9 +343,9 @@ Public Class ProductInManage
             .MergeCells = True
         End With
 
-        sql = "I-" & Now.ToString("yyyy") & "-________"
+        ListID = "I-" & Now.ToString("yyyy") & "-________"
         TitleString = Chr(10) & Modcon.CompanyName & "入库单" & Chr(10)
-        TitleString = TitleString & "单号：" & sql & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & Chr(10)
+        TitleString = TitleString & "单号：" & ListID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & Chr(10)
         TitleString = TitleString & "供应商：_____ 联系人：_____ 客户电话：_____ 地址：__________" & Chr(10)
         m_Xls.Cells(nowrow, 1) = TitleString
         nowrow = nowrow + 1
