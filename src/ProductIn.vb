@@ -36,10 +36,10 @@ Public Class ProductIn
         If ByClassCheckBox.Checked = True Then
             ' With no category node selected, the category filter is skipped instead of failing on
             ' a missing Tag.
-            If ClassTreeView.SelectedNode Is Nothing Then GoTo MiarcCode
+            If ClassTreeView.SelectedNode Is Nothing Then GoTo ByNameFilter
             StrSql = StrSql & " And A.ClassID=" & InNumFormat(Val(ClassTreeView.SelectedNode.Tag))
         End If
-MiarcCode:
+ByNameFilter:
         If ByNameCheckBox.Checked = True Then
             Dim KWords() As String
             Dim TSql As String = ""
@@ -354,7 +354,7 @@ MiarcCode:
     End Sub
 
 
-    Private Sub PriceInTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByPriceInTextBox1.KeyPress, ByPriceInTextBox2.KeyPress
+    Private Sub ByPriceInTextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByPriceInTextBox1.KeyPress, ByPriceInTextBox2.KeyPress
         e.Handled = True
         ' The pattern matches a single digit or a dot. A dot is refused when the box is empty or
         ' already holds one, and backspace (8) is allowed.
@@ -365,7 +365,7 @@ MiarcCode:
         End If
     End Sub
 
-    Private Sub BarcodeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByBarcodeTextBox.KeyPress
+    Private Sub ByBarcodeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ByBarcodeTextBox.KeyPress
         e.Handled = True
         ' Only letters, digits and backspace are typed into the box. Enter adds the product whose
         ' barcode matches exactly.
@@ -381,7 +381,7 @@ MiarcCode:
         End If
     End Sub
 
-    Private Sub BarcodeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ByBarcodeTextBox.TextChanged
+    Private Sub ByBarcodeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ByBarcodeTextBox.TextChanged
         Dim MyData As DataSet
         Dim TClass As ClassData
         TClass = New ClassData
@@ -441,14 +441,14 @@ MiarcCode:
     Public Sub BarCodeAddProduct()
         Dim MyDataReader As OleDbDataReader
         Dim StrSql As Object
-        Dim ProductAccessPrice As Double = 0
+        Dim ProductPrice As Double = 0
         Dim TClass As New ClassData
         StrSql = " select A.ID as 产品ID,A.Barcode as 条形码,A.MyName as 产品名称,B.ClassName as 类别,A.Brand as 品牌,A.Model as 型号,A.Standard as 规格,A.PackageNum as 包装数,A.Unit as 单位,A.StoreNum as 库存,A.PriceIn as 进货价,A.PriceWholeSale as 批发价,A.PriceWholeSale2 as 批发价2,A.PriceWholeSale3 as 批发价3,A.PriceOut as 销售价,A.PriceOutVip as 会员价,A.MyDescribe as 产品描述,A.RecordTime as 录入时间 from ProductMain A,ProductClass B where A.ClassID=B.ClassID And A.Barcode = '" & ByBarcodeTextBox.Text.Trim.Replace("'", "''") & "'"
         If TClass.OpenDB Then
             MyDataReader = TClass.GetDataReader(StrSql)
             If MyDataReader.Read Then
-                ProductAccessPrice = CDbl(MyDataReader("进货价"))
-                If ProductAccessPrice <= 0 Then
+                ProductPrice = CDbl(MyDataReader("进货价"))
+                If ProductPrice <= 0 Then
                     If MessageBox.Show("该商品价格不正常！！！是否继续？", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then MyDataReader.Close() : TClass.CloseDB() : Exit Sub
                 End If
                 Dim DataRow As New DataGridViewRow
@@ -457,7 +457,7 @@ MiarcCode:
                 DataRow.Cells(1).Value = MyDataReader("产品名称")
                 DataRow.Cells(2).Value = MyDataReader("类别")
                 DataRow.Cells(3).Value = MyDataReader("品牌") & " " & MyDataReader("型号") & " " & MyDataReader("规格")
-                DataRow.Cells(4).Value = ProductAccessPrice
+                DataRow.Cells(4).Value = ProductPrice
                 ' A scanned product always enters with quantity 1 at its stored purchase price.
                 DataRow.Cells(5).Value = 1
                 DataRow.Cells(6).Value = MyDataReader("单位")
@@ -695,9 +695,9 @@ MiarcCode:
         End If
         MyApp.Cells(RR, 1) = ProductCountLabel.Text & vbLf & "白单(存根)          红单(客户)          黄单(回单)" & vbLf & "打单员：" & CreatorName & " 业务员：_____ 仓管员：_____ 检货员：_____ (收/发)货员：_____" & vbLf & "  电话：" & Telephone & "  传真：" & Facsimile & " 地址：" & Address & vbLf & CompanyDescribeFormat(Describe)
 
-        Dim A3 As Object = objWorkSheet.PageSetup
+        Dim PageSetup As Object = objWorkSheet.PageSetup
 
-        A3 = Nothing
+        PageSetup = Nothing
 
         MyApp.Visible = True
 
@@ -706,7 +706,7 @@ MiarcCode:
 
     Public Function ProductListPrint() As Boolean
         Dim TitleRowNum As Integer = 1
-        Dim TileStr As String = ""
+        Dim TitleStr As String = ""
         Dim TitleStr1 As String = ""
         Dim TitleStr2 As String = ""
         Dim BodyStr As String = ""
@@ -727,7 +727,7 @@ MiarcCode:
             End If
         End If
 
-        TileStr = Modcon.CompanyName & "入库单"
+        TitleStr = Modcon.CompanyName & "入库单"
 
         TitleRowNum1 = 2
         TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
@@ -742,7 +742,7 @@ MiarcCode:
                     StrSql = "select * From SupplierMain where ID=" & CInt(item.value) & ""
                     MyDataReader = TClass.GetDataReader(StrSql)
                     If MyDataReader.Read Then
-                        TileStr = Modcon.CompanyName & "入库单"
+                        TitleStr = Modcon.CompanyName & "入库单"
                         TitleStr1 = "    单号：" & PLID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
                         TitleStr1 = TitleStr1 & "    供应商：" & MyDataReader("MyName").ToString & " 联系人：" & MyDataReader("ContactName").ToString & " 客户电话：" & MyDataReader("Telephone").ToString & " 地址：" & MyDataReader("Address").ToString & vbLf
                     End If
@@ -761,7 +761,7 @@ MiarcCode:
 
             ' The document receives the entry grid and PLID, so the printed number is whatever
             ' PLID holds at this moment.
-            Dim document As StringPrintDocument = New StringPrintDocument(TileStr, TitleRowNum1, TitleStr1, TitleRowNum2, BodyStr, BodyRowNum, FooterStr2, FooterRowNum2, FooterStr1, FooterRowNum1, TitleStr2, BottomRowNum, ProductInDataGridView, TitleRowNum, PLID)
+            Dim document As StringPrintDocument = New StringPrintDocument(TitleStr, TitleRowNum1, TitleStr1, TitleRowNum2, BodyStr, BodyRowNum, FooterStr2, FooterRowNum2, FooterStr1, FooterRowNum1, TitleStr2, BottomRowNum, ProductInDataGridView, TitleRowNum, PLID)
             If storedPageSettings IsNot Nothing Then
                 document.DefaultPageSettings = storedPageSettings
             End If
@@ -771,7 +771,6 @@ MiarcCode:
             standardMargins.Top = 0
             standardMargins.Bottom = 0
 
-            Dim pd As New Printing.PrintDocument
             ' Margins are zeroed after any stored page settings are applied, so saved margins
             ' never survive.
             document.DefaultPageSettings.Margins = standardMargins
@@ -794,8 +793,8 @@ MiarcCode:
 
             Dim printerDialog As New PrintDialog
             printerDialog.Document = document
-            Dim pagesetupdialog As DialogResult = printerDialog.ShowDialog
-            If pagesetupdialog = Windows.Forms.DialogResult.OK Then
+            Dim result As DialogResult = printerDialog.ShowDialog
+            If result = Windows.Forms.DialogResult.OK Then
                 document.Print()
             End If
 
