@@ -60,8 +60,6 @@ Partial Public Class ProductOut
         OpContents = vbLf & "白单(存根)          红单(客户)          黄单(回单)" & vbLf & "打单员：" & CreatorName & " 业务员：________ 仓管员：________ 检货员：________ (收/发)货员：________"
         OpContents = OpContents & vbLf & "电话：" & Telephone & "  传真：" & Facsimile & " 地址：" & Address & vbLf
         OpContentsLineNum = 4
-        OpContents = OpContents
-        OpContentsLineNum = OpContentsLineNum
 
         Dim TotalPrintHeight As Integer
         Try
@@ -95,8 +93,7 @@ Partial Public Class ProductOut
             ' 参数值设置为"Ceiling", "Floor", "Round", 或者 "Truncate,
             Dim args(0) As Object
             args(0) = StrLen(Describe) / 80
-            Dim result As Integer = ProductOutDataGridView.Rows.Count * 25 + TitleDrawLineNum * 25 + DrawContentLineNum * 25 + OutListContentLineNum * 25 + OpContentsLineNum * 25 + type.InvokeMember(info, Reflection.BindingFlags.InvokeMethod, Nothing, Nothing, args) * 25
-            TotalPrintHeight = result
+            TotalPrintHeight = ProductOutDataGridView.Rows.Count * 25 + TitleDrawLineNum * 25 + DrawContentLineNum * 25 + OutListContentLineNum * 25 + OpContentsLineNum * 25 + type.InvokeMember(info, Reflection.BindingFlags.InvokeMethod, Nothing, Nothing, args) * 25
             TotalPrintHeight = Math.Ceiling((TotalPrintHeight) / 575) * 575
             Dim MyPageSize As New PaperSize("自定义纸张大小", 900, TotalPrintHeight)
             ' 接下来设置默认页面
