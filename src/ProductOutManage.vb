@@ -458,8 +458,6 @@ Public Class ProductOutManage
         Competence4 = vbLf & "白单(存根)          红单(客户)          黄单(回单)" & vbLf & "打单员：" & UserName & " 业务员：________ 仓管员：________ 检货员：________ (收/发)货员：________"
         Competence4 += vbLf & "电话：" & Telephone & "  传真：" & Facsimile & " 地址：" & Address & vbLf
         i = 4
-        Competence4 = Competence4
-        i = i
         Try
             Dim DS As New StringPrintDocument(Competence1, b, Competence2, left2, Competence, left1, Competence3, top1, Competence4, i, Competence5, top2, ProductOutDataGridView, c, ListNum)
             If Not (storedPageSettings Is Nothing) Then DS.DefaultPageSettings = storedPageSettings
