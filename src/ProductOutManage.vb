@@ -430,36 +430,36 @@ Public Class ProductOutManage
 
     Sub ProductListPrint()
         Dim ListNum As String
-        Dim Competence As String = ""
-        Dim Competence3 As String = ""
-        Dim Competence4 As String = ""
-        Dim Competence5 As String = ""
+        Dim StrBody As String = ""
+        Dim StrBody2 As String = ""
+        Dim StrEnd As String = ""
+        Dim StrEnd2 As String = ""
 
-        Dim Competence1 As String = ""
-        Dim Competence2 As String = ""
+        Dim StrHead As String = ""
+        Dim StrHead2 As String = ""
 
-        Dim left1 As Integer = 0
-        Dim left2 As Integer = 0
-        Dim top1 As Integer = 0
-        Dim top2 As Integer = 0
+        Dim StrBodyRow As Integer = 0
+        Dim StrHeadRow2 As Integer = 0
+        Dim StrBodyRow2 As Integer = 0
+        Dim StrEndRow2 As Integer = 0
 
-        Dim c As Integer = 4
-        Dim b As Integer = 0
-        Dim i As Integer = 0
+        Dim PrintType As Integer = 4
+        Dim StrHeadRow As Integer = 0
+        Dim StrEndRow As Integer = 0
 
         ListNum = "O-" & Now.ToString("yyyy") & "-" & "________"
-        Competence1 = Modcon.CompanyName & "出库单"
-        b = 2
-        Competence2 = "    单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
-        Competence2 += "    客户：________ 联系人：_____ 客户电话：________ 地址：____________________ " & vbLf
-        left2 = 2
+        StrHead = Modcon.CompanyName & "出库单"
+        StrHeadRow = 2
+        StrHead2 = "    单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
+        StrHead2 += "    客户：________ 联系人：_____ 客户电话：________ 地址：____________________ " & vbLf
+        StrHeadRow2 = 2
         ProductCount()
-        Competence = "       " & ProductCountLabel.Text
-        Competence4 = vbLf & "白单(存根)          红单(客户)          黄单(回单)" & vbLf & "打单员：" & UserName & " 业务员：________ 仓管员：________ 检货员：________ (收/发)货员：________"
-        Competence4 += vbLf & "电话：" & Telephone & "  传真：" & Facsimile & " 地址：" & Address & vbLf
-        i = 4
+        StrBody = "       " & ProductCountLabel.Text
+        StrEnd = vbLf & "白单(存根)          红单(客户)          黄单(回单)" & vbLf & "打单员：" & UserName & " 业务员：________ 仓管员：________ 检货员：________ (收/发)货员：________"
+        StrEnd += vbLf & "电话：" & Telephone & "  传真：" & Facsimile & " 地址：" & Address & vbLf
+        StrEndRow = 4
         Try
-            Dim DS As New StringPrintDocument(Competence1, b, Competence2, left2, Competence, left1, Competence3, top1, Competence4, i, Competence5, top2, ProductOutDataGridView, c, ListNum)
+            Dim DS As New StringPrintDocument(StrHead, StrHeadRow, StrHead2, StrHeadRow2, StrBody, StrBodyRow, StrBody2, StrBodyRow2, StrEnd, StrEndRow, StrEnd2, StrEndRow2, ProductOutDataGridView, PrintType, ListNum)
             If Not (storedPageSettings Is Nothing) Then DS.DefaultPageSettings = storedPageSettings
             Dim m As New Printing.Margins '定义边距
             m.Left = 0
@@ -468,7 +468,7 @@ Public Class ProductOutManage
             m.Bottom = 0
             Dim P As New PrintDocument
             DS.DefaultPageSettings.Margins = m    '设置边距
-            Dim PaperHeight As Integer = (ProductOutDataGridView.Rows.Count * 25) + (b * 25) + (left2 * 25) + (left1 * 25) + (i * 25) + Math.Ceiling(ModFunction.StrLen(Describe) / 80) * 25
+            Dim PaperHeight As Integer = (ProductOutDataGridView.Rows.Count * 25) + (StrHeadRow * 25) + (StrHeadRow2 * 25) + (StrBodyRow * 25) + (StrEndRow * 25) + Math.Ceiling(ModFunction.StrLen(Describe) / 80) * 25
 
             '以下是将纸张高度大小调整为575的倍数，方便分页打印
             PaperHeight = (Math.Ceiling(PaperHeight / 575)) * 575
