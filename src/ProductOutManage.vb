@@ -345,7 +345,7 @@ Public Class ProductOutManage
         Dim n, i As Integer
         Dim ListNum As String
         Dim m, j As Integer
-        Dim Competence As String
+        Dim TitleText As String
 
         Dim objApp As Object
         objApp = CreateObject("Excel.Application")
@@ -377,10 +377,10 @@ Public Class ProductOutManage
         End With
 
         ListNum = "O-" & Now.ToString("yyyy") & "-" & "________"
-        Competence = vbLf & Modcon.CompanyName & "出库单" & vbLf
-        Competence = Competence & "单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
-        Competence += "客户：_____ 联系人：_____ 客户电话：_____ 地址：" & "__________" & vbLf
-        objApp.Cells(i, 1) = Competence
+        TitleText = vbLf & Modcon.CompanyName & "出库单" & vbLf
+        TitleText = TitleText & "单号：" & ListNum & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbLf
+        TitleText += "客户：_____ 联系人：_____ 客户电话：_____ 地址：" & "__________" & vbLf
+        objApp.Cells(i, 1) = TitleText
         i = i + 1
         For j = 0 To m - 1
             objApp.Cells(i, j + 1) = ProductOutDataGridView.Columns(j).HeaderText
