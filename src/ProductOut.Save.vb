@@ -4,15 +4,15 @@ Partial Public Class ProductOut
 
     Sub ProductCount()
         Dim Row As Integer
-        Dim Cell As Integer
+        Dim RowCount As Integer
         Dim TotalNum As Double
 
         TotalPrice = 0.0
         TotalNum = 0.0
-        Cell = 0
+        RowCount = 0
         Row = 0
-        Cell = ProductOutDataGridView.Rows.Count
-        For Row = 0 To Cell - 1
+        RowCount = ProductOutDataGridView.Rows.Count
+        For Row = 0 To RowCount - 1
             ' Cells 4 and 5 hold price and quantity as text, and multiplying the strings relies on
             ' late-bound conversion to Double. A cell whose Value is Nothing makes ToString throw.
             TotalPrice = TotalPrice + ProductOutDataGridView.Rows(Row).Cells(4).Value.ToString * ProductOutDataGridView.Rows(Row).Cells(5).Value.ToString
@@ -21,7 +21,7 @@ Partial Public Class ProductOut
         Next
         ' Shows the line count, total quantity and total price (1234.5 appears as ￥1,234.50), plus
         ' the capital-numeral form.
-        ProductCountLabel.Text = "共 " & Cell & " 种  " & TotalNum & " 件    总价格为 " & TotalPrice.ToString("￥#,##0.00") & " 元  大写：" & CapitalRMB(TotalPrice)
+        ProductCountLabel.Text = "共 " & RowCount & " 种  " & TotalNum & " 件    总价格为 " & TotalPrice.ToString("￥#,##0.00") & " 元  大写：" & CapitalRMB(TotalPrice)
     End Sub
 
     Function ProductOutDatabase() As Boolean
