@@ -199,7 +199,7 @@ Partial Public Class ProductOut
 
 
     '按产品名称/品牌/型号/描述搜索
-    Private Sub ByNameTextBox_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ByNameTextBox.TextChanged
+    Private Sub ByNameTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ByNameTextBox.TextChanged
         Dim Db As New ClassData
         Dim SqlStr As String = ""
         Dim MyDataSet As DataSet
