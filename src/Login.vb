@@ -9,7 +9,7 @@ Public Class Login
     Private LoginCheckStr As Integer
     Private MyDiskID2 As String = ""
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Login_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         sender.ImeMode = ImeMode.OnHalf
@@ -121,7 +121,7 @@ Public Class Login
     End Sub
 
     '登录检查
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoginButton.Click
+    Private Sub LoginButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoginButton.Click
         If InStr(TextBox1.Text.Trim, "'") >= 1 Or InStr(TextBox2.Text.Trim, "'") >= 1 Then
             MsgBox("登录错误", vbExclamation, "警告")
 
@@ -288,13 +288,13 @@ Public Class Login
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
+    Private Sub ResetButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         TextBox1.Text = ""
         TextBox2.Text = ""
     End Sub
 
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTableButton.Click
+    Private Sub CreateTableButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTableButton.Click
         TestTable.Show()
     End Sub
 
@@ -302,11 +302,11 @@ Public Class Login
         PrintForm3.Show()
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DatabaseConfigButton.Click
+    Private Sub DatabaseConfigButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DatabaseConfigButton.Click
         DatabaseConfig.ShowDialog()
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         XMLTest.Show()
     End Sub
 End Class
