@@ -6,7 +6,7 @@ Imports System.Management
 
 Public Class Login
 
-    Private LoginCheckStr As Integer
+    Private LoginCheckResult As Integer
     Private MyDiskID2 As String = ""
 
     Private Sub Login_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -130,7 +130,7 @@ Public Class Login
 
         Else
             LoginCheck(TextBox1.Text.Trim, TextBox2.Text.Trim)
-            If LoginCheckStr = 1 Then
+            If LoginCheckResult = 1 Then
                 Dim result As Integer
                 result = MsgBox("欢迎进入系统!", MsgBoxStyle.Information, "提示")
                 MainManage.Show()
@@ -168,7 +168,7 @@ Public Class Login
             MyDataReader = MyClassData.GetDataReader(SqlString)
             If MyDataReader.Read = True Then
 
-                LoginCheckStr = 1
+                LoginCheckResult = 1
 
                 UserID = MyDataReader.Item("ID")
                 Modcon.UserName = MyDataReader.Item("UserName")
@@ -184,7 +184,7 @@ Public Class Login
 
                 Result = MsgBox("恭喜你已成功登录", vbInformation, "系统消息")
             Else
-                LoginCheckStr = 0
+                LoginCheckResult = 0
 
                 Result = MsgBox("密码和账号不符，请重试，并检查该账号是否存在。", vbInformation, "系统登录失败")
                 TextBox2.Text = ""
