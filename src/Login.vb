@@ -68,7 +68,6 @@ Public Class Login
         If SoftVersion Then
             '连接SQL数据库
             Dim MySqlConnection As SqlClient.SqlConnection
-            MySqlConnection = Nothing
             MySqlConnection = New SqlClient.SqlConnection(ConnectString)
 
             If MySqlConnection.State <> ConnectionState.Open Then
@@ -87,7 +86,6 @@ Public Class Login
             '数据库读取
 
             Dim MyOleDbConnection As OleDbConnection
-            MyOleDbConnection = Nothing
             MyOleDbConnection = New OleDbConnection(ConnectString)
 
             If MyOleDbConnection.State <> ConnectionState.Open Then
