@@ -129,8 +129,7 @@ Public Class Login
         Else
             LoginCheck(TextBox1.Text.Trim, TextBox2.Text.Trim)
             If LoginCheckResult = 1 Then
-                Dim result As Integer
-                result = MsgBox("欢迎进入系统!", MsgBoxStyle.Information, "提示")
+                MsgBox("欢迎进入系统!", MsgBoxStyle.Information, "提示")
                 MainManage.Show()
                 ' The sign-in window steps aside, and closes with the main window, which ends the
                 ' program.
@@ -145,7 +144,6 @@ Public Class Login
     Sub LoginCheck(ByVal userName As Object, ByVal UserPassWord As Object)
         Dim SqlString As String
         Dim MyDataReader As OleDbDataReader
-        Dim Result As Integer
 
         If UserRadioButton.Checked Then
             SqlString = "select * From UserMain where UserName='" & Replace(CStr(userName), "'", "''") & "' and UserPassWord='" & Replace(CStr(UserPassWord), "'", "''") & "'"
@@ -180,11 +178,11 @@ Public Class Login
                 UserLevel = MyDataReader.Item("UserLevel")
 
 
-                Result = MsgBox("恭喜你已成功登录", vbInformation, "系统消息")
+                MsgBox("恭喜你已成功登录", vbInformation, "系统消息")
             Else
                 LoginCheckResult = 0
 
-                Result = MsgBox("密码和账号不符，请重试，并检查该账号是否存在。", vbInformation, "系统登录失败")
+                MsgBox("密码和账号不符，请重试，并检查该账号是否存在。", vbInformation, "系统登录失败")
                 TextBox2.Text = ""
 
             End If
