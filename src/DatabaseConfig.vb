@@ -380,7 +380,7 @@ Public Class DatabaseConfig
     ''' Runs CreateTable on the database that ClassData opens. The result is ignored because
     ''' CreateTable shows its own messages.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTableButton.Click
+    Private Sub CreateTableButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTableButton.Click
         CreateTable()
 
     End Sub
