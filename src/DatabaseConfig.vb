@@ -46,10 +46,10 @@ Public Class DatabaseConfig
     '测试连接数据库
     Private Sub TestConnectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestConnectButton.Click
 
-        Dim dbconn As System.Data.Common.DbConnection = Nothing
+        Dim dbconn As System.Data.Common.DbConnection
 
 
-        Dim ConnectStr As String = ""
+        Dim ConnectStr As String
      
         ' When SoftVersion is True, the test uses SQL Server with the typed values. Otherwise it
         ' opens the Jet file ShopData.mdb in the startup folder with fixed credentials, and the
@@ -84,7 +84,7 @@ Public Class DatabaseConfig
         ' Creation uses only the local default instance ("."). The address box is ignored here,
         ' and nothing happens when SoftVersion is False.
         If SoftVersion = True Then
-            Dim dbconn As SqlConnection = Nothing
+            Dim dbconn As SqlConnection
             ' An empty Initial Catalog connects to the login's default database. This only proves
             ' that the login works and the service is running.
             dbconn = New SqlConnection("Data Source=.;Initial Catalog=;User Id=" & Trim(DatabaseUserTextBox.Text) & ";Password=" & Trim(DatabasePasswordTextBox.Text) & ";")
@@ -146,7 +146,7 @@ Public Class DatabaseConfig
                 dbconn.Open()
             End If
 
-            Dim DatabaseComm As SqlCommand = Nothing
+            Dim DatabaseComm As SqlCommand
 
             Dim strSql As String
 
@@ -197,8 +197,8 @@ Public Class DatabaseConfig
     ''' </summary>
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         If SoftVersion = True Then
-            Dim dbconn As SqlConnection = Nothing
-            Dim ConnectStr As String = ""
+            Dim dbconn As SqlConnection
+            Dim ConnectStr As String
            
             ConnectStr = "Data Source=" & Trim(DatabaseAddressTextBox.Text) & ";Initial Catalog=" & Trim(DatabaseNameTextBox.Text) & ";Persist Security Info=True;User ID=" & Trim(DatabaseUserTextBox.Text) & ";Password=" & Trim(DatabasePasswordTextBox.Text) & ""
 
