@@ -20,26 +20,26 @@ Public Class TestTable
 
         Dim [MyClass] As ClassData
 
-        Dim PrivateCreate146 As String = "create   table  Manager(id  int identity(1,1) primary key ,ClassID Int default 0, UserName   varchar(50), UserPassWord   varchar(50),UserLevel Int default 0, LastLoginTime   DateTime,LastLoginIp varchar(20)) "
-        Dim PrivateCreate147 As String = "insert into Manager (ClassID,UserName,UserPassWord,UserLevel,LastLoginTime,LastLoginIp) values('0','admin','" & MD5("123", 16) & "',0,getDate(),'127.0.0.1') "
-        Dim PrivateCreate154 As String = "update Manager set UserPassWord='" & MD5("123", 16) & "' where id=1 "
-        Dim PrivateCreate148 As String = "create   table  UserClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
-        Dim PrivateCreate149 As String = "create   table  UserMain(ID  int identity(1,1) primary key,ClassID Int default 0,UserName Nvarchar(50),UserPassWord   varchar(50),UserLevel int default 0,MyName Nvarchar(50),Area Nvarchar(20),Telephone Nvarchar(20),Address Nvarchar(50),MyDescribe Nvarchar(100))"
-        Dim PrivateCreate150 As String = "create   table  ProductClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
-        Dim PrivateCreate165 As String = "create   table  ProductMain(ID  int identity(1,1) primary key ,Barcode varchar(20),ClassID Int default 0, MyName   Nvarchar(50),Model Nvarchar(20),Standard Nvarchar(20),MyDescribe Nvarchar(100),PackageNum int default 0,Unit Nvarchar(5),PriceIn float default 0,PriceIn2 float default 0,PriceOut  float default 0,PriceOutVip float default 0,PriceWholeSale float default 0,PriceWholeSale2 float default 0,PriceWholeSale3 float default 0,InOrder int default 0,StoreNum float default 0,NormalStoreNum float default 0,RecordTime DateTime,IsValid Int default 0)"
-        Dim PrivateCreate151 As String = "create   table  SellerClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
-        Dim PrivateCreate152 As String = "create   table  SellerMain(ID  int identity(1,1) primary key,MyName Nvarchar(50),ClassID Int default 0,UserLevel int default 0,Area Nvarchar(20),ContactName Nvarchar(20),Telephone Nvarchar(20),Address Nvarchar(50),MyDescribe Nvarchar(100))"
-        Dim PrivateCreate153 As String = "create   table  SupplierClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
-        Dim PrivateCreate155 As String = "create   table  SupplierMain(ID  int identity(1,1) primary key,MyName Nvarchar(50),ClassID Int default 0,UserLevel int default 0,Area Nvarchar(20),ContactName Nvarchar(20),Telephone Nvarchar(20),Address Nvarchar(50),MyDescribe Nvarchar(100))"
-        Dim PrivateCreate156 As String = "create   table  ProductIn(ID  int identity(1,1) primary key ,ProductID Int default 0,InPrice float default 0,InNum  float default 0,ProductInListID Int default 0,RecordTime DateTime,IsValid Int default 0)"
-        Dim PrivateCreate157 As String = "create   table  ProductInList(ID  int identity(1,1) primary key ,CreatorID Int default 0,SupplierID Int default 0,RecordTime DateTime)"
-        Dim PrivateCreate158 As String = "create   table  ProductOut(ID  int identity(1,1) primary key ,ProductID Int default 0,OutPrice float default 0,OutNum  float default 0,ProductOutListID Int default 0,RecordTime DateTime,IsValid Int default 0)"
-        Dim PrivateCreate159 As String = "create   table  ProductOutList(ID  int identity(1,1) primary key ,CreatorID Int default 0,SellerID Int default 0,RecordTime DateTime)"
-        Dim PrivateCreate166 As String = "create   table  Config(ID  int identity(1,1) primary key ,CompanyName Nvarchar(50),ContactName Nvarchar(20),Telephone Nvarchar(30),Facsimile Nvarchar(30), MobileTelephone Nvarchar(30),PostalCode Nvarchar(10),Address Nvarchar(100),WebAddress Nvarchar(100))"
-        Dim PrivateCreate167 As String = "insert into Config (CompanyName,ContactName,Telephone,Facsimile,MobileTelephone,PostalCode,Address,WebAddress) values('示例进销存管理系统','示例','13000000000','13000000000','13000000000','510000','中国广东','http://www.shop-demo.example/') "
-        Dim PrivateAdd160 As String = "insert into UserMain(ClassID,UserName,UserPassWord,UserLevel,MyName,Area,Telephone,Address,MyDescribe) values('1','无名用户','123','1','NoName','NoArea','NoTelphone','NoAddress','NoDescribe')"
-        Dim PrivateAdd161 As String = "insert into SupplierMain(MyName,ClassID,UserLevel,Area,ContactName,Telephone,Address,MyDescribe) values('无名供应商','1','1','NoArea','NoName','NoTelephone','NoAddress','NoDescribe')"
-        Dim PrivateAdd162 As String = "insert into SellerMain(MyName,ClassID,UserLevel,Area,ContactName,Telephone,Address,MyDescribe)  values('无名代理商','1','1','NoArea','NoName','NoTelephone','NoAddress','NoDescribe')"
+        Dim CreateManagerSql As String = "create   table  Manager(id  int identity(1,1) primary key ,ClassID Int default 0, UserName   varchar(50), UserPassWord   varchar(50),UserLevel Int default 0, LastLoginTime   DateTime,LastLoginIp varchar(20)) "
+        Dim AddAdminSql As String = "insert into Manager (ClassID,UserName,UserPassWord,UserLevel,LastLoginTime,LastLoginIp) values('0','admin','" & MD5("123", 16) & "',0,getDate(),'127.0.0.1') "
+        Dim SetAdminPasswordSql As String = "update Manager set UserPassWord='" & MD5("123", 16) & "' where id=1 "
+        Dim CreateUserClassSql As String = "create   table  UserClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
+        Dim CreateUserMainSql As String = "create   table  UserMain(ID  int identity(1,1) primary key,ClassID Int default 0,UserName Nvarchar(50),UserPassWord   varchar(50),UserLevel int default 0,MyName Nvarchar(50),Area Nvarchar(20),Telephone Nvarchar(20),Address Nvarchar(50),MyDescribe Nvarchar(100))"
+        Dim CreateProductClassSql As String = "create   table  ProductClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
+        Dim CreateProductMainSql As String = "create   table  ProductMain(ID  int identity(1,1) primary key ,Barcode varchar(20),ClassID Int default 0, MyName   Nvarchar(50),Model Nvarchar(20),Standard Nvarchar(20),MyDescribe Nvarchar(100),PackageNum int default 0,Unit Nvarchar(5),PriceIn float default 0,PriceIn2 float default 0,PriceOut  float default 0,PriceOutVip float default 0,PriceWholeSale float default 0,PriceWholeSale2 float default 0,PriceWholeSale3 float default 0,InOrder int default 0,StoreNum float default 0,NormalStoreNum float default 0,RecordTime DateTime,IsValid Int default 0)"
+        Dim CreateSellerClassSql As String = "create   table  SellerClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
+        Dim CreateSellerMainSql As String = "create   table  SellerMain(ID  int identity(1,1) primary key,MyName Nvarchar(50),ClassID Int default 0,UserLevel int default 0,Area Nvarchar(20),ContactName Nvarchar(20),Telephone Nvarchar(20),Address Nvarchar(50),MyDescribe Nvarchar(100))"
+        Dim CreateSupplierClassSql As String = "create   table  SupplierClass(ClassID  int identity(1,1) primary key , ClassName   Nvarchar(50),ParentID Int default 0,ClassDescribe Nvarchar(100),InOrder int default 0) "
+        Dim CreateSupplierMainSql As String = "create   table  SupplierMain(ID  int identity(1,1) primary key,MyName Nvarchar(50),ClassID Int default 0,UserLevel int default 0,Area Nvarchar(20),ContactName Nvarchar(20),Telephone Nvarchar(20),Address Nvarchar(50),MyDescribe Nvarchar(100))"
+        Dim CreateProductInSql As String = "create   table  ProductIn(ID  int identity(1,1) primary key ,ProductID Int default 0,InPrice float default 0,InNum  float default 0,ProductInListID Int default 0,RecordTime DateTime,IsValid Int default 0)"
+        Dim CreateProductInListSql As String = "create   table  ProductInList(ID  int identity(1,1) primary key ,CreatorID Int default 0,SupplierID Int default 0,RecordTime DateTime)"
+        Dim CreateProductOutSql As String = "create   table  ProductOut(ID  int identity(1,1) primary key ,ProductID Int default 0,OutPrice float default 0,OutNum  float default 0,ProductOutListID Int default 0,RecordTime DateTime,IsValid Int default 0)"
+        Dim CreateProductOutListSql As String = "create   table  ProductOutList(ID  int identity(1,1) primary key ,CreatorID Int default 0,SellerID Int default 0,RecordTime DateTime)"
+        Dim CreateConfigSql As String = "create   table  Config(ID  int identity(1,1) primary key ,CompanyName Nvarchar(50),ContactName Nvarchar(20),Telephone Nvarchar(30),Facsimile Nvarchar(30), MobileTelephone Nvarchar(30),PostalCode Nvarchar(10),Address Nvarchar(100),WebAddress Nvarchar(100))"
+        Dim AddConfigSql As String = "insert into Config (CompanyName,ContactName,Telephone,Facsimile,MobileTelephone,PostalCode,Address,WebAddress) values('示例进销存管理系统','示例','13000000000','13000000000','13000000000','510000','中国广东','http://www.shop-demo.example/') "
+        Dim AddUserSql As String = "insert into UserMain(ClassID,UserName,UserPassWord,UserLevel,MyName,Area,Telephone,Address,MyDescribe) values('1','无名用户','123','1','NoName','NoArea','NoTelphone','NoAddress','NoDescribe')"
+        Dim AddSupplierSql As String = "insert into SupplierMain(MyName,ClassID,UserLevel,Area,ContactName,Telephone,Address,MyDescribe) values('无名供应商','1','1','NoArea','NoName','NoTelephone','NoAddress','NoDescribe')"
+        Dim AddSellerSql As String = "insert into SellerMain(MyName,ClassID,UserLevel,Area,ContactName,Telephone,Address,MyDescribe)  values('无名代理商','1','1','NoArea','NoName','NoTelephone','NoAddress','NoDescribe')"
 
         [MyClass] = New ClassData
 
@@ -48,37 +48,37 @@ Public Class TestTable
 
             ' Only when creating Manager succeeds do the later statements run. Their own results
             ' are not checked, so the success message appears whatever they return.
-            If [MyClass].ExecuteCommand(PrivateCreate146) = True Then
-                [MyClass].ExecuteCommand(PrivateCreate147)
+            If [MyClass].ExecuteCommand(CreateManagerSql) = True Then
+                [MyClass].ExecuteCommand(AddAdminSql)
                 ' On a new table, identity(1,1) gives the admin row inserted above id 1, and this
                 ' sets it to the same hash again.
-                [MyClass].ExecuteCommand(PrivateCreate154)
-                [MyClass].ExecuteCommand(PrivateCreate148)
-                [MyClass].ExecuteCommand(PrivateCreate149)
-                [MyClass].ExecuteCommand(PrivateCreate150)
-                [MyClass].ExecuteCommand(PrivateCreate165)
+                [MyClass].ExecuteCommand(SetAdminPasswordSql)
+                [MyClass].ExecuteCommand(CreateUserClassSql)
+                [MyClass].ExecuteCommand(CreateUserMainSql)
+                [MyClass].ExecuteCommand(CreateProductClassSql)
+                [MyClass].ExecuteCommand(CreateProductMainSql)
 
-                [MyClass].ExecuteCommand(PrivateCreate151)
-                [MyClass].ExecuteCommand(PrivateCreate152)
-                [MyClass].ExecuteCommand(PrivateCreate153)
-                [MyClass].ExecuteCommand(PrivateCreate155)
+                [MyClass].ExecuteCommand(CreateSellerClassSql)
+                [MyClass].ExecuteCommand(CreateSellerMainSql)
+                [MyClass].ExecuteCommand(CreateSupplierClassSql)
+                [MyClass].ExecuteCommand(CreateSupplierMainSql)
 
                 ' ProductIn and ProductOut point to their list tables by ProductInListID and
                 ' ProductOutListID. No foreign keys are declared, so the order of these creates is
                 ' not enforced.
-                [MyClass].ExecuteCommand(PrivateCreate156)
-                [MyClass].ExecuteCommand(PrivateCreate157)
-                [MyClass].ExecuteCommand(PrivateCreate158)
-                [MyClass].ExecuteCommand(PrivateCreate159)
+                [MyClass].ExecuteCommand(CreateProductInSql)
+                [MyClass].ExecuteCommand(CreateProductInListSql)
+                [MyClass].ExecuteCommand(CreateProductOutSql)
+                [MyClass].ExecuteCommand(CreateProductOutListSql)
 
-                [MyClass].ExecuteCommand(PrivateCreate166)
-                [MyClass].ExecuteCommand(PrivateCreate167)
+                [MyClass].ExecuteCommand(CreateConfigSql)
+                [MyClass].ExecuteCommand(AddConfigSql)
 
                 ' Each insert must follow the create of its own table, or it fails against a
                 ' missing table.
-                [MyClass].ExecuteCommand(PrivateAdd160)
-                [MyClass].ExecuteCommand(PrivateAdd161)
-                [MyClass].ExecuteCommand(PrivateAdd162)
+                [MyClass].ExecuteCommand(AddUserSql)
+                [MyClass].ExecuteCommand(AddSupplierSql)
+                [MyClass].ExecuteCommand(AddSellerSql)
 
                 MsgBox("表创建成功!")
             Else
