@@ -18,7 +18,7 @@ Public Class TestTable
     Dim sql As String = Nothing
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
 
-        Dim [MyClass] As ClassData
+        Dim MyClassData As ClassData
 
         Dim CreateManagerSql As String = "create   table  Manager(id  int identity(1,1) primary key ,ClassID Int default 0, UserName   varchar(50), UserPassWord   varchar(50),UserLevel Int default 0, LastLoginTime   DateTime,LastLoginIp varchar(20)) "
         Dim AddAdminSql As String = "insert into Manager (ClassID,UserName,UserPassWord,UserLevel,LastLoginTime,LastLoginIp) values('0','admin','" & MD5("123", 16) & "',0,getDate(),'127.0.0.1') "
@@ -41,44 +41,44 @@ Public Class TestTable
         Dim AddSupplierSql As String = "insert into SupplierMain(MyName,ClassID,UserLevel,Area,ContactName,Telephone,Address,MyDescribe) values('无名供应商','1','1','NoArea','NoName','NoTelephone','NoAddress','NoDescribe')"
         Dim AddSellerSql As String = "insert into SellerMain(MyName,ClassID,UserLevel,Area,ContactName,Telephone,Address,MyDescribe)  values('无名代理商','1','1','NoArea','NoName','NoTelephone','NoAddress','NoDescribe')"
 
-        [MyClass] = New ClassData
+        MyClassData = New ClassData
 
         '开始扔命令
-        If [MyClass].OpenDB = True Then
+        If MyClassData.OpenDB = True Then
 
             ' Only when creating Manager succeeds do the later statements run. Their own results
             ' are not checked, so the success message appears whatever they return.
-            If [MyClass].ExecuteCommand(CreateManagerSql) = True Then
-                [MyClass].ExecuteCommand(AddAdminSql)
+            If MyClassData.ExecuteCommand(CreateManagerSql) = True Then
+                MyClassData.ExecuteCommand(AddAdminSql)
                 ' On a new table, identity(1,1) gives the admin row inserted above id 1, and this
                 ' sets it to the same hash again.
-                [MyClass].ExecuteCommand(SetAdminPasswordSql)
-                [MyClass].ExecuteCommand(CreateUserClassSql)
-                [MyClass].ExecuteCommand(CreateUserMainSql)
-                [MyClass].ExecuteCommand(CreateProductClassSql)
-                [MyClass].ExecuteCommand(CreateProductMainSql)
+                MyClassData.ExecuteCommand(SetAdminPasswordSql)
+                MyClassData.ExecuteCommand(CreateUserClassSql)
+                MyClassData.ExecuteCommand(CreateUserMainSql)
+                MyClassData.ExecuteCommand(CreateProductClassSql)
+                MyClassData.ExecuteCommand(CreateProductMainSql)
 
-                [MyClass].ExecuteCommand(CreateSellerClassSql)
-                [MyClass].ExecuteCommand(CreateSellerMainSql)
-                [MyClass].ExecuteCommand(CreateSupplierClassSql)
-                [MyClass].ExecuteCommand(CreateSupplierMainSql)
+                MyClassData.ExecuteCommand(CreateSellerClassSql)
+                MyClassData.ExecuteCommand(CreateSellerMainSql)
+                MyClassData.ExecuteCommand(CreateSupplierClassSql)
+                MyClassData.ExecuteCommand(CreateSupplierMainSql)
 
                 ' ProductIn and ProductOut point to their list tables by ProductInListID and
                 ' ProductOutListID. No foreign keys are declared, so the order of these creates is
                 ' not enforced.
-                [MyClass].ExecuteCommand(CreateProductInSql)
-                [MyClass].ExecuteCommand(CreateProductInListSql)
-                [MyClass].ExecuteCommand(CreateProductOutSql)
-                [MyClass].ExecuteCommand(CreateProductOutListSql)
+                MyClassData.ExecuteCommand(CreateProductInSql)
+                MyClassData.ExecuteCommand(CreateProductInListSql)
+                MyClassData.ExecuteCommand(CreateProductOutSql)
+                MyClassData.ExecuteCommand(CreateProductOutListSql)
 
-                [MyClass].ExecuteCommand(CreateConfigSql)
-                [MyClass].ExecuteCommand(AddConfigSql)
+                MyClassData.ExecuteCommand(CreateConfigSql)
+                MyClassData.ExecuteCommand(AddConfigSql)
 
                 ' Each insert must follow the create of its own table, or it fails against a
                 ' missing table.
-                [MyClass].ExecuteCommand(AddUserSql)
-                [MyClass].ExecuteCommand(AddSupplierSql)
-                [MyClass].ExecuteCommand(AddSellerSql)
+                MyClassData.ExecuteCommand(AddUserSql)
+                MyClassData.ExecuteCommand(AddSupplierSql)
+                MyClassData.ExecuteCommand(AddSellerSql)
 
                 MsgBox("表创建成功!")
             Else
@@ -87,7 +87,7 @@ Public Class TestTable
             End If
 
             ' Reached only when OpenDB returned True.
-            [MyClass].CloseDB()
+            MyClassData.CloseDB()
         End If
     End Sub
 
