@@ -99,7 +99,7 @@ Public Class TestTable
         ' Must match the folder in the mdf and ldf filenames below. Changing one without the other
         ' makes CREATE DATABASE look in a different folder.
         Const sqlDBPath As String = "D:\ShopData" '数据库文件的路径
-        Dim sqlCommand2 As String
+        Dim CreateDatabaseSql As String
         conn = New SqlConnection(ConnectionString)
 
         If conn.State <> ConnectionState.Open Then
@@ -118,14 +118,14 @@ Public Class TestTable
         End If
 
         '创建数据库
-        sqlCommand2 = "CREATE DATABASE ShopData ON PRIMARY (Name=ShopData_data, " _
+        CreateDatabaseSql = "CREATE DATABASE ShopData ON PRIMARY (Name=ShopData_data, " _
                    & "filename = 'D:\ShopData\ShopData.mdf', size=3,maxsize=5, " _
                    & "filegrowth=10%) log on(name=ShopData_log, " _
                    & "filename='D:\ShopData\ShopData.ldf',size=3,maxsize=20,filegrowth=1)"
 
         ' Sizes are in MB. The data file starts at 3 and grows by 10% (about 0.3 MB) per step up
         ' to 5. The log starts at 3 and grows 1 MB per step up to 20.
-        cmd = New SqlCommand(sqlCommand2, conn)
+        cmd = New SqlCommand(CreateDatabaseSql, conn)
 
         ' Only the CREATE DATABASE call is guarded. Failures in Open or CreateDirectory above are
         ' not caught here.
