@@ -52,9 +52,9 @@ Public Class PrintForm3
             Dim myDataSetLook As DataSet = myDataProduct.GetDataSet(cmdString, "ProductShow") '产品表 '将产品的销售信息表，装入dataset
 
             ProductDataGridView.DataSource = myDataSetLook.Tables("ProductShow").DefaultView
-            Dim MyDataReader As OleDbDataAdapter = myDataProduct.GetDataAdapter(cmdString)
+            Dim MyDataAdapter As OleDbDataAdapter = myDataProduct.GetDataAdapter(cmdString)
 
-            Dim myPrintDataTable As New PrintDataTable(DataBaseToDataTable(MyDataReader, "ProductShow"))
+            Dim myPrintDataTable As New PrintDataTable(DataBaseToDataTable(MyDataAdapter, "ProductShow"))
             myPrintDataTable.Print()
 
 
