@@ -370,7 +370,6 @@ Public Class MainManage
             Dim sqlcon As System.Data.SqlClient.SqlConnection
             Dim sql As String
             Dim mycommand As System.Data.SqlClient.SqlCommand
-            Dim ComName As String = SystemInformation.ComputerName
 
 
             ' Switches the session to master so the command does not run inside the shop
