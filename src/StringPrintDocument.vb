@@ -87,15 +87,11 @@ Public Class StringPrintDocument
         ' points whatever the page unit, so only this keeps text, its clip and the lines together.
         ev.Graphics.PageUnit = GraphicsUnit.Point
         ev.Graphics.ScaleTransform(0.72F, 0.72F)
-        Dim PrintX_unit As Integer
         Dim CurrentLine As Single = 0
         Dim firstMargin As Single
         Dim topMargin As Single
-        Dim footMargin As Single
-        PrintX_unit = 0
         firstMargin = Modcon.LeftMargin + 10
         topMargin = Modcon.TopMargin
-        footMargin = ev.MarginBounds.Height / PrintFont.GetHeight(ev.Graphics) * StrHeadRow + PrintFont.GetHeight(ev.Graphics) * StrBodyRow + PrintFont.GetHeight(ev.Graphics) * StrEndRow
         CurrentLine = topMargin
         ' 右对齐
         Dim ColRight As StringFormat = New StringFormat()
