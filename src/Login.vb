@@ -6,10 +6,10 @@ Imports System.Management
 
 Public Class Login
 
-    Private LoginCheckStr As Integer
+    Private LoginCheckResult As Integer
     Private MyDiskID2 As String = ""
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Login_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         sender.ImeMode = ImeMode.OnHalf
@@ -68,7 +68,6 @@ Public Class Login
         If SoftVersion Then
             '连接SQL数据库
             Dim MySqlConnection As SqlClient.SqlConnection
-            MySqlConnection = Nothing
             MySqlConnection = New SqlClient.SqlConnection(ConnectString)
 
             If MySqlConnection.State <> ConnectionState.Open Then
@@ -87,7 +86,6 @@ Public Class Login
             '数据库读取
 
             Dim MyOleDbConnection As OleDbConnection
-            MyOleDbConnection = Nothing
             MyOleDbConnection = New OleDbConnection(ConnectString)
 
             If MyOleDbConnection.State <> ConnectionState.Open Then
@@ -121,7 +119,7 @@ Public Class Login
     End Sub
 
     '登录检查
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoginButton.Click
+    Private Sub LoginButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoginButton.Click
         If InStr(TextBox1.Text.Trim, "'") >= 1 Or InStr(TextBox2.Text.Trim, "'") >= 1 Then
             MsgBox("登录错误", vbExclamation, "警告")
 
@@ -130,9 +128,8 @@ Public Class Login
 
         Else
             LoginCheck(TextBox1.Text.Trim, TextBox2.Text.Trim)
-            If LoginCheckStr = 1 Then
-                Dim result As Integer
-                result = MsgBox("欢迎进入系统!", MsgBoxStyle.Information, "提示")
+            If LoginCheckResult = 1 Then
+                MsgBox("欢迎进入系统!", MsgBoxStyle.Information, "提示")
                 MainManage.Show()
                 ' The sign-in window steps aside, and closes with the main window, which ends the
                 ' program.
@@ -147,7 +144,6 @@ Public Class Login
     Sub LoginCheck(ByVal userName As Object, ByVal UserPassWord As Object)
         Dim SqlString As String
         Dim MyDataReader As OleDbDataReader
-        Dim Result As Integer
 
         If UserRadioButton.Checked Then
             SqlString = "select * From UserMain where UserName='" & Replace(CStr(userName), "'", "''") & "' and UserPassWord='" & Replace(CStr(UserPassWord), "'", "''") & "'"
@@ -168,7 +164,7 @@ Public Class Login
             MyDataReader = MyClassData.GetDataReader(SqlString)
             If MyDataReader.Read = True Then
 
-                LoginCheckStr = 1
+                LoginCheckResult = 1
 
                 UserID = MyDataReader.Item("ID")
                 Modcon.UserName = MyDataReader.Item("UserName")
@@ -182,11 +178,11 @@ Public Class Login
                 UserLevel = MyDataReader.Item("UserLevel")
 
 
-                Result = MsgBox("恭喜你已成功登录", vbInformation, "系统消息")
+                MsgBox("恭喜你已成功登录", vbInformation, "系统消息")
             Else
-                LoginCheckStr = 0
+                LoginCheckResult = 0
 
-                Result = MsgBox("密码和账号不符，请重试，并检查该账号是否存在。", vbInformation, "系统登录失败")
+                MsgBox("密码和账号不符，请重试，并检查该账号是否存在。", vbInformation, "系统登录失败")
                 TextBox2.Text = ""
 
             End If
@@ -288,13 +284,13 @@ Public Class Login
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
+    Private Sub ResetButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         TextBox1.Text = ""
         TextBox2.Text = ""
     End Sub
 
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTableButton.Click
+    Private Sub CreateTableButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTableButton.Click
         TestTable.Show()
     End Sub
 
@@ -302,11 +298,11 @@ Public Class Login
         PrintForm3.Show()
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DatabaseConfigButton.Click
+    Private Sub DatabaseConfigButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DatabaseConfigButton.Click
         DatabaseConfig.ShowDialog()
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         XMLTest.Show()
     End Sub
 End Class
