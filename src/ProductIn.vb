@@ -705,7 +705,7 @@ ByNameFilter:
 
 
     Public Function ProductListPrint() As Boolean
-        Dim TitleRowNum As Integer = 1
+        Dim PrintType As Integer = 1
         Dim TitleStr As String = ""
         Dim TitleStr1 As String = ""
         Dim TitleStr2 As String = ""
@@ -761,7 +761,7 @@ ByNameFilter:
 
             ' The document receives the entry grid and PLID, so the printed number is whatever
             ' PLID holds at this moment.
-            Dim document As StringPrintDocument = New StringPrintDocument(TitleStr, TitleRowNum1, TitleStr1, TitleRowNum2, BodyStr, BodyRowNum, FooterStr2, FooterRowNum2, FooterStr1, FooterRowNum1, TitleStr2, BottomRowNum, ProductInDataGridView, TitleRowNum, PLID)
+            Dim document As StringPrintDocument = New StringPrintDocument(TitleStr, TitleRowNum1, TitleStr1, TitleRowNum2, BodyStr, BodyRowNum, FooterStr2, FooterRowNum2, FooterStr1, FooterRowNum1, TitleStr2, BottomRowNum, ProductInDataGridView, PrintType, PLID)
             If storedPageSettings IsNot Nothing Then
                 document.DefaultPageSettings = storedPageSettings
             End If

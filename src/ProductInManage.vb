@@ -399,7 +399,7 @@ Public Class ProductInManage
         Dim TitleStringRows As Integer = 2
         Dim LeftString_Head As String = ""
         Dim LeftString_HeadRows As Integer = 0
-        Dim LeftString_HeadRowSpace As Integer = 2
+        Dim PrintType As Integer = 2
         Dim LeftString As String = "    单号：" & ListID & "   打印时间：" & Now.ToString("yyyy-MM-dd HH:mm:ss") & Chr(10)
         LeftString = LeftString & "    供应商：________ 联系人：_____ 客户电话：________ 地址：_____________________ " & Chr(10)
         Dim LeftStringRows As Integer = 2
@@ -430,7 +430,7 @@ Public Class ProductInManage
         Try
             Dim MyStringPrintDocument As StringPrintDocument
             MyStringPrintDocument = New StringPrintDocument _
-            (TitleString, TitleStringRows, LeftString, LeftStringRows, RightString, RightString_HeadRows, RightString_Foot, RightString_FootRows, LeftString_Foot, LeftString_FootRows, LeftString_Head, LeftString_HeadRows, ProductInDataGridView, LeftString_HeadRowSpace, ListID)
+            (TitleString, TitleStringRows, LeftString, LeftStringRows, RightString, RightString_HeadRows, RightString_Foot, RightString_FootRows, LeftString_Foot, LeftString_FootRows, LeftString_Head, LeftString_HeadRows, ProductInDataGridView, PrintType, ListID)
             If storedPageSettings IsNot Nothing Then _
                 MyStringPrintDocument.DefaultPageSettings = storedPageSettings
 

@@ -7,7 +7,7 @@ Partial Public Class ProductOut
 
     '打印函数
     Public Function ProductListPrint() As Boolean
-        Dim TitleContentGap As Integer = 3 '这里的间隔是指从"目录"到"内容"间需要间隔几行
+        Dim PrintType As Integer = 3
 
         Dim TitleContents As String = "" '"标题"显示的内容
         Dim DrawContents As String = "" '该字符串是具体打印的内容（即在标题下面显示的内容）
@@ -65,7 +65,7 @@ Partial Public Class ProductOut
         Try
 
             Dim myPageSettings As New PageSettings()
-            Dim myDocument As New StringPrintDocument(TitleContents, TitleDrawLineNum, DrawContents, DrawContentLineNum, OutListContent, OutListContentLineNum, Visits, VisitsDrawLineNum, OpContents, OpContentsLineNum, "", 0, ProductOutDataGridView, TitleContentGap, PLID)
+            Dim myDocument As New StringPrintDocument(TitleContents, TitleDrawLineNum, DrawContents, DrawContentLineNum, OutListContent, OutListContentLineNum, Visits, VisitsDrawLineNum, OpContents, OpContentsLineNum, "", 0, ProductOutDataGridView, PrintType, PLID)
             If storedPageSettings IsNot Nothing Then
                 myDocument.DefaultPageSettings = storedPageSettings
             End If
