@@ -42,7 +42,7 @@ Partial Public Class ProductManage
         End If
     End Sub
 
-    Private Sub ByCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ByLessNormalStoreCheckBox.CheckedChanged
+    Private Sub ByLessNormalStoreCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ByLessNormalStoreCheckBox.CheckedChanged
 
     End Sub
 
