@@ -50,8 +50,6 @@ Partial Public Class ProductManage
         Dim CountNum As Double = 0
         Dim CountPrice As Double = 0
         Dim FormRowNum, RowNum As Integer
-        FormRowNum = 0
-        RowNum = 0
         RowNum = ProductDataGridView.Rows.Count
         For FormRowNum = 0 To RowNum - 1
             ' Every listed row must hold numeric 进货价 and 库存 values, because the cells are found by
