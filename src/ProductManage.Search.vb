@@ -31,7 +31,6 @@ Partial Public Class ProductManage
 
         If ByNameCheckBox.Checked = True Then
 
-            i = 0
             str1 = ""
             ' The words are split on single spaces. Each word adds its own And group, so every
             ' word must appear, and each may be in the name, brand, model or description. "red
@@ -232,7 +231,6 @@ Partial Public Class ProductManage
         IDTextBox.Text = ""
         SubmitButton.Enabled = False
 
-        i = 0
         sub_str = ""
         ' Same word splitting as the search button: one And group per space-separated word, all of
         ' which must match.
