@@ -87,7 +87,6 @@ Partial Class ProductManage
         ' Each grid row goes one sheet row lower; with 5 products, data fills rows 3 to 7.
         For i = 0 To row - 1
             startLine = startLine + 1
-            startCol = 0
             For startCol = 0 To column - 1
                 application.Cells(startLine, startCol + 1) = ProductDataGridView.Rows(i).Cells(startCol).Value.ToString
             Next
