@@ -64,9 +64,9 @@ Partial Class ProductManage
         End With
 
 
-        Dim date1 As String
-        date1 = "" & Modcon.CompanyName & "产品表（日期：" & Now.ToString("yyyy-MM-dd") & "）" & vbLf
-        application.Cells(startLine, 1) = date1
+        Dim titleStr As String
+        titleStr = "" & Modcon.CompanyName & "产品表（日期：" & Now.ToString("yyyy-MM-dd") & "）" & vbLf
+        application.Cells(startLine, 1) = titleStr
         startLine = startLine + 1
 
         '设置标题
