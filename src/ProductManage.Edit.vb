@@ -240,7 +240,7 @@ Partial Public Class ProductManage
         Dim IsValidNumStr As String = ""
         Dim MyclassData As ClassData
         Dim sqlCheckStr As String = ""
-        Dim ACCOUNTID As Integer
+        Dim ProductIDNum As Integer
         Dim myitem As item
 
         '类别
@@ -277,9 +277,9 @@ Partial Public Class ProductManage
         End If
 
         If Not IsNumeric(IDTextBox.Text) Or IDTextBox.Text = "" Then
-            ACCOUNTID = 0
+            ProductIDNum = 0
         Else
-            ACCOUNTID = CInt(IDTextBox.Text)
+            ProductIDNum = CInt(IDTextBox.Text)
         End If
 
 
