@@ -360,7 +360,7 @@ Partial Public Class ProductManage
         End If
 
         '正常情况
-        Dim sqlStr As String = ""
+        Dim sqlStr As String
         sqlStr = "Delete From ProductMain where ID=" & InNumFormat(IDTextBox.Text) & " "
         Dim Kfclass As New ClassData
         If Kfclass.OpenDB = True Then
