@@ -14,7 +14,6 @@ Public Class ProductClassManage
     End Sub
 
     Sub ShowClassList()
-        Dim StrSql As Object = "select ClassName From ProductClass"
         If obj.OpenDB Then
             LoadClassTreeView("select * from ProductClass where ParentID=0", Nothing)
             obj.closeDB()
