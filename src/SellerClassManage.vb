@@ -12,8 +12,6 @@ Public Class SellerClassManage
         Me.Text = "代理商类别管理-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
     Sub ShowClassList()
-        Dim StrSql As String
-        StrSql = "select ClassName From SellerClass"
         If obj.OpenDB Then
             LoadClassTreeView("select * from SellerClass where ParentID=0", Nothing)
             obj.closeDB()
