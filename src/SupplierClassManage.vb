@@ -16,7 +16,6 @@ Public Class SupplierClassManage
         Me.Text = "供应商类别管理-" + Modcon.CompanyName + "-" + Modcon.SoftInfo
     End Sub
     Public Sub ShowClassList()
-        Dim StrSql As Object = "select ClassName From SupplierClass"
         If obj.OpenDB = True Then
             LoadClassTreeView("select * from SupplierClass where ParentID=0", Nothing) '注意：只查询顶端节点
             obj.closeDB()
