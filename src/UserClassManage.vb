@@ -18,9 +18,6 @@ Public Class UserClassManage
         Me.Text = "用户类别管理" & "-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
     Sub ShowClassList()
-        Dim str As String = Nothing
-
-        str = "select ClassName From UserClass"
         If obj.OpenDB Then
             LoadClassTreeView("select * from UserClass where ParentID=0", Nothing)
             obj.closeDB()
