@@ -58,16 +58,16 @@ Public Class ProductClassManage
         Dim tmpHeadStr As String = HeadStr
         ClassTable = obj.GetDataSetNoName(StrSql).tables(0)
         If (ClassTable.Rows.Count = 0) Then Exit Sub
-        Dim Nodes As String
+        Dim branchStr As String
         For i As Integer = 0 To ClassTable.Rows.Count - 1
             If i = ClassTable.Rows.Count - 1 Then
-                Nodes = "┗"
+                branchStr = "┗"
                 tmpHeadStr = HeadStr & "  "
             Else
-                Nodes = "┣"
+                branchStr = "┣"
                 tmpHeadStr = HeadStr & "┃"
             End If
-            Me.ClassComboBox.Items.Add(New item(ClassTable.Rows(i).Item("ClassID").ToString(), HeadStr & Nodes & ClassTable.Rows(i).Item("ClassName").ToString()))
+            Me.ClassComboBox.Items.Add(New item(ClassTable.Rows(i).Item("ClassID").ToString(), HeadStr & branchStr & ClassTable.Rows(i).Item("ClassName").ToString()))
             LoadClassComboBox("select * from ProductClass where ParentID=" & Val(ClassTable.Rows(i).Item("ClassID").ToString()), tmpHeadStr)
         Next
     End Sub
