@@ -117,7 +117,7 @@ Public Class SellerClassManage
         Dim InOrder As Integer
         ' This local obj hides the form-level obj inside this handler.
         Dim obj As ClassData
-        Dim ThisClassParenID As Integer
+        Dim ThisClassParentID As Integer
         Dim StrSql As String = ""
         Dim SelectedItem As item
         ' With the box ticked and no entry chosen, the parent becomes 0, so the class is saved as
@@ -125,15 +125,15 @@ Public Class SellerClassManage
         ' 0 after Add.
         If ParentIDSetCheckBox.Checked Then
             If ClassComboBox.SelectedIndex = -1 Then
-                ThisClassParenID = 0
+                ThisClassParentID = 0
             Else
                 SelectedItem = TryCast(ClassComboBox.Items(ClassComboBox.SelectedIndex), item)
                 If SelectedItem IsNot Nothing Then
-                    ThisClassParenID = CInt(SelectedItem.value)
+                    ThisClassParentID = CInt(SelectedItem.value)
                 End If
             End If
         Else
-            ThisClassParenID = ParentIDTextBox.Text
+            ThisClassParentID = ParentIDTextBox.Text
         End If
         If ClassNameTextBox.Text = "" Then
             MsgBox("类别名称未填写！")
@@ -147,11 +147,11 @@ Public Class SellerClassManage
             InOrder = InOrderTextBox.Text
         End If
         If buttonMode = "Add" Then
-            StrSql = "Insert into SellerClass(ClassName,ParentID,ClassDescribe,InOrder) Values('" & InStringFormat(ClassNameTextBox.Text) & "'," & InNumFormat(ThisClassParenID) & ",'" & InStringFormat(ClassDescribeTextBox.Text) & "'," & InNumFormat(InOrder) & ") "
+            StrSql = "Insert into SellerClass(ClassName,ParentID,ClassDescribe,InOrder) Values('" & InStringFormat(ClassNameTextBox.Text) & "'," & InNumFormat(ThisClassParentID) & ",'" & InStringFormat(ClassDescribeTextBox.Text) & "'," & InNumFormat(InOrder) & ") "
         ElseIf buttonMode = "Change" Then
             ' A class cannot be its own parent. The descendant walk below never looks at the class
             ' itself, so that case has to be caught here.
-            If ThisClassParenID = Val(ClassIDTextBox.Text) Then
+            If ThisClassParentID = Val(ClassIDTextBox.Text) Then
                 MsgBox("不能把自已做为父类或子类！")
                 Exit Sub
             End If
@@ -159,12 +159,12 @@ Public Class SellerClassManage
             ' CheckClassTree only walks the descendants of the edited class and never sets the
             ' flag back to True, so it must be reset just before the call. Otherwise a False left
             ' over from an earlier rejected submit would block every later edit.
-            CheckClassTree("select * from SellerClass where ParentID=" & InNumFormat(Val(ClassIDTextBox.Text)), ThisClassParenID)
+            CheckClassTree("select * from SellerClass where ParentID=" & InNumFormat(Val(ClassIDTextBox.Text)), ThisClassParentID)
             If IsCheckClassTree = False Then
                 MsgBox("不充许当前设置的父类在子类中！")
                 Exit Sub
             End If
-            StrSql = "Update SellerClass set ClassName='" & InStringFormat(ClassNameTextBox.Text) & "',ParentID=" & InNumFormat(ThisClassParenID) & ",ClassDescribe='" & InStringFormat(ClassDescribeTextBox.Text) & "',InOrder=" & InNumFormat(InOrder) & " where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
+            StrSql = "Update SellerClass set ClassName='" & InStringFormat(ClassNameTextBox.Text) & "',ParentID=" & InNumFormat(ThisClassParentID) & ",ClassDescribe='" & InStringFormat(ClassDescribeTextBox.Text) & "',InOrder=" & InNumFormat(InOrder) & " where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
         Else
             MsgBox("请选择一个操作")
             Exit Sub
