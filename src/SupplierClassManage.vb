@@ -207,16 +207,16 @@ Public Class SupplierClassManage
             Exit Sub
         End If
         Dim StrSql As String = "Delete From SupplierClass where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
-        Dim [myclass] As New ClassData
-        If [myclass].OpenDB = True Then
-            If [myclass].ExecuteCommand(StrSql) AndAlso DeleteSubClass([myclass], "SupplierClass", Val(ClassIDTextBox.Text)) Then
+        Dim myobj As New ClassData
+        If myobj.OpenDB = True Then
+            If myobj.ExecuteCommand(StrSql) AndAlso DeleteSubClass(myobj, "SupplierClass", Val(ClassIDTextBox.Text)) Then
                 MsgBox("删除成功!")
             Else
                 MsgBox("删除失败!")
             End If
             ClassTreeView.Nodes.Clear()
             LoadClassTreeView("select * from SupplierClass where ParentID=0", Nothing)
-            [myclass].CloseDB()
+            myobj.CloseDB()
         End If
         buttonMode = "Delete"
         ClassComboBox.Items.Clear()
