@@ -283,20 +283,20 @@ Public Class UserClassManage
     End Sub
 
     Private Sub ClassTreeView_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles ClassTreeView.AfterSelect
-        Dim DataSet As DataTable
+        Dim ClassTable As DataTable
         Dim str As String
 
         Dim Sclass As New ClassData
         If Sclass.OpenDB Then
             str = "select * from UserClass where ClassID=" & Val(ClassTreeView.SelectedNode.Tag)
-            DataSet = Sclass.GetDataSetNoName(str).Tables(0)
-            ClassIDTextBox.Text = DataSet.Rows(0).Item("ClassID").ToString()
-            ClassComboBox.Text = DataSet.Rows(0).Item("ParentID").ToString()
-            ParentIDTextBox.Text = DataSet.Rows(0).Item("ParentID").ToString()
-            ClassNameLabel.Text = DataSet.Rows(0).Item("ClassName").ToString()
-            ClassNameTextBox.Text = DataSet.Rows(0).Item("ClassName").ToString()
-            InOrderTextBox.Text = DataSet.Rows(0).Item("InOrder").ToString()
-            ClassDescribeTextBox.Text = DataSet.Rows(0).Item("ClassDescribe").ToString()
+            ClassTable = Sclass.GetDataSetNoName(str).Tables(0)
+            ClassIDTextBox.Text = ClassTable.Rows(0).Item("ClassID").ToString()
+            ClassComboBox.Text = ClassTable.Rows(0).Item("ParentID").ToString()
+            ParentIDTextBox.Text = ClassTable.Rows(0).Item("ParentID").ToString()
+            ClassNameLabel.Text = ClassTable.Rows(0).Item("ClassName").ToString()
+            ClassNameTextBox.Text = ClassTable.Rows(0).Item("ClassName").ToString()
+            InOrderTextBox.Text = ClassTable.Rows(0).Item("InOrder").ToString()
+            ClassDescribeTextBox.Text = ClassTable.Rows(0).Item("ClassDescribe").ToString()
             ' Selecting a node only fills the fields; submitting still needs Add or Edit.
             ClassSubmitButton.Enabled = False
             Sclass.CloseDB()
