@@ -149,7 +149,6 @@ Public Class UserClassManage
 
         ' ParentID stays 0 (top level) when the checkbox is set but the selected entry is not an
         ' item.
-        ParentID = Nothing
         ' With the checkbox ticked, the parent comes from the combo box and no selection means top
         ' level. Otherwise the current parent from the selected node is kept, or 0 after Add.
         If ParentIDSetCheckBox.Checked Then
@@ -239,7 +238,7 @@ Public Class UserClassManage
             MsgBox("请在类别列表中选一个类别再进行操作！")
             Exit Sub
         End If
-        Dim str As String = Nothing
+        Dim str As String
 
         str = "Delete From UserClass where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
         Dim SClass As New ClassData
