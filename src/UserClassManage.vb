@@ -18,9 +18,6 @@ Public Class UserClassManage
         Me.Text = "用户类别管理" & "-" & Modcon.CompanyName & "-" & Modcon.SoftInfo
     End Sub
     Sub ShowClassList()
-        Dim str As String = Nothing
-
-        str = "select ClassName From UserClass"
         If obj.OpenDB Then
             LoadClassTreeView("select * from UserClass where ParentID=0", Nothing)
             obj.closeDB()
@@ -152,7 +149,6 @@ Public Class UserClassManage
 
         ' ParentID stays 0 (top level) when the checkbox is set but the selected entry is not an
         ' item.
-        ParentID = Nothing
         ' With the checkbox ticked, the parent comes from the combo box and no selection means top
         ' level. Otherwise the current parent from the selected node is kept, or 0 after Add.
         If ParentIDSetCheckBox.Checked Then
@@ -242,7 +238,7 @@ Public Class UserClassManage
             MsgBox("请在类别列表中选一个类别再进行操作！")
             Exit Sub
         End If
-        Dim str As String = Nothing
+        Dim str As String
 
         str = "Delete From UserClass where ClassID=" & InNumFormat(Val(ClassIDTextBox.Text)) & " "
         Dim SClass As New ClassData
@@ -286,20 +282,20 @@ Public Class UserClassManage
     End Sub
 
     Private Sub ClassTreeView_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles ClassTreeView.AfterSelect
-        Dim DataSet As DataTable
+        Dim ClassTable As DataTable
         Dim str As String
 
         Dim Sclass As New ClassData
         If Sclass.OpenDB Then
             str = "select * from UserClass where ClassID=" & Val(ClassTreeView.SelectedNode.Tag)
-            DataSet = Sclass.GetDataSetNoName(str).Tables(0)
-            ClassIDTextBox.Text = DataSet.Rows(0).Item("ClassID").ToString()
-            ClassComboBox.Text = DataSet.Rows(0).Item("ParentID").ToString()
-            ParentIDTextBox.Text = DataSet.Rows(0).Item("ParentID").ToString()
-            ClassNameLabel.Text = DataSet.Rows(0).Item("ClassName").ToString()
-            ClassNameTextBox.Text = DataSet.Rows(0).Item("ClassName").ToString()
-            InOrderTextBox.Text = DataSet.Rows(0).Item("InOrder").ToString()
-            ClassDescribeTextBox.Text = DataSet.Rows(0).Item("ClassDescribe").ToString()
+            ClassTable = Sclass.GetDataSetNoName(str).Tables(0)
+            ClassIDTextBox.Text = ClassTable.Rows(0).Item("ClassID").ToString()
+            ClassComboBox.Text = ClassTable.Rows(0).Item("ParentID").ToString()
+            ParentIDTextBox.Text = ClassTable.Rows(0).Item("ParentID").ToString()
+            ClassNameLabel.Text = ClassTable.Rows(0).Item("ClassName").ToString()
+            ClassNameTextBox.Text = ClassTable.Rows(0).Item("ClassName").ToString()
+            InOrderTextBox.Text = ClassTable.Rows(0).Item("InOrder").ToString()
+            ClassDescribeTextBox.Text = ClassTable.Rows(0).Item("ClassDescribe").ToString()
             ' Selecting a node only fills the fields; submitting still needs Add or Edit.
             ClassSubmitButton.Enabled = False
             Sclass.CloseDB()
