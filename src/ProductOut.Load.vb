@@ -78,14 +78,6 @@ Partial Public Class ProductOut
         ProductOutDataGridView.Columns.Add(Column12)
         ProductOutDataGridView.Columns.Add(Column13)
         ProductOutDataGridView.Columns.Add(Column14)
-        Dim newRow As New DataGridViewRow
-        newRow.CreateCells(ProductOutDataGridView)
-        newRow.Cells(0).Value = "aaa"
-        newRow.Cells(1).Value = "bbb"
-        newRow.Cells(2).Value = "ccc"
-        newRow.Cells(3).Value = "ddd"
-        newRow.Cells(4).Value = "aaa"
-        Dim rowArray() As String = {"aa", "bb", "cc", "dd", "ss"}
         '----------读入代理商-----------
         SellerComboBox.Items.Clear()
         ' One ClassData is reused for both lists, and each query opens and closes it. If OpenDB

@@ -80,7 +80,6 @@ Partial Public Class ProductOut
             myMargins.Right = 0
             myMargins.Top = 0
             myMargins.Bottom = 0
-            Dim p As New PrintDocument()
             myDocument.DefaultPageSettings.Margins = myMargins
             '定义文本边距是要使用每社空接口必须使用StringPrintDocument类的DefaultPageSettings
             '因为纸张大小可以随意定义并且不是1比1映射到真实纸张所以需要设定文本边距，不然默认边

@@ -466,7 +466,6 @@ Public Class ProductOutManage
             m.Right = 0
             m.Top = 0
             m.Bottom = 0
-            Dim P As New PrintDocument
             DS.DefaultPageSettings.Margins = m    '设置边距
             Dim PaperHeight As Integer = (ProductOutDataGridView.Rows.Count * 25) + (StrHeadRow * 25) + (StrHeadRow2 * 25) + (StrBodyRow * 25) + (StrEndRow * 25) + Math.Ceiling(ModFunction.StrLen(Describe) / 80) * 25
 
