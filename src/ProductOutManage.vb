@@ -63,21 +63,21 @@ Public Class ProductOutManage
     Private Sub LoadClassComboBox(ByVal StrSql As String, ByVal HeadStr As String)
         Dim HeadString As String = HeadStr
         Dim Ds As DataSet = Obj.GetDataSetNoName(StrSql)
-        Dim Rows As DataTable = Ds.Tables(0)
-        If Rows.Rows.Count = 0 Then
+        Dim ClassTable As DataTable = Ds.Tables(0)
+        If ClassTable.Rows.Count = 0 Then
             Exit Sub
         End If
-        For i As Integer = 0 To Rows.Rows.Count - 1
+        For i As Integer = 0 To ClassTable.Rows.Count - 1
             Dim strflag As String
-            If i = Rows.Rows.Count - 1 Then
+            If i = ClassTable.Rows.Count - 1 Then
                 strflag = "┗"
                 HeadString = HeadStr & "  "
             Else
                 strflag = "┣"
                 HeadString = HeadStr & "┃"
             End If
-            ClassComboBox.Items.Add(New item(Rows.Rows(i)("ClassID").ToString, HeadStr & strflag & Rows.Rows(i)("ClassName").ToString))
-            LoadClassComboBox("select * from ProductClass where ParentID=" & Val(Rows.Rows(i)("ClassID").ToString) & "", HeadString)
+            ClassComboBox.Items.Add(New item(ClassTable.Rows(i)("ClassID").ToString, HeadStr & strflag & ClassTable.Rows(i)("ClassName").ToString))
+            LoadClassComboBox("select * from ProductClass where ParentID=" & Val(ClassTable.Rows(i)("ClassID").ToString) & "", HeadString)
         Next
     End Sub
     Private Sub ByDateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ByDateTimePicker1.ValueChanged
@@ -459,27 +459,27 @@ Public Class ProductOutManage
         StrEnd += vbLf & "电话：" & Telephone & "  传真：" & Facsimile & " 地址：" & Address & vbLf
         StrEndRow = 4
         Try
-            Dim DS As New StringPrintDocument(StrHead, StrHeadRow, StrHead2, StrHeadRow2, StrBody, StrBodyRow, StrBody2, StrBodyRow2, StrEnd, StrEndRow, StrEnd2, StrEndRow2, ProductOutDataGridView, PrintType, ListNum)
-            If Not (storedPageSettings Is Nothing) Then DS.DefaultPageSettings = storedPageSettings
+            Dim document As New StringPrintDocument(StrHead, StrHeadRow, StrHead2, StrHeadRow2, StrBody, StrBodyRow, StrBody2, StrBodyRow2, StrEnd, StrEndRow, StrEnd2, StrEndRow2, ProductOutDataGridView, PrintType, ListNum)
+            If Not (storedPageSettings Is Nothing) Then document.DefaultPageSettings = storedPageSettings
             Dim m As New Printing.Margins '定义边距
             m.Left = 0
             m.Right = 0
             m.Top = 0
             m.Bottom = 0
-            DS.DefaultPageSettings.Margins = m    '设置边距
+            document.DefaultPageSettings.Margins = m    '设置边距
             Dim PaperHeight As Integer = (ProductOutDataGridView.Rows.Count * 25) + (StrHeadRow * 25) + (StrHeadRow2 * 25) + (StrBodyRow * 25) + (StrEndRow * 25) + Math.Ceiling(ModFunction.StrLen(Describe) / 80) * 25
 
             '以下是将纸张高度大小调整为575的倍数，方便分页打印
             PaperHeight = (Math.Ceiling(PaperHeight / 575)) * 575
 
             Dim ps As New PaperSize("自定义纸张大小", 900, PaperHeight) '可以单独设置每张纸张的大小
-            DS.DefaultPageSettings.PaperSize = ps '设置纸张大小
+            document.DefaultPageSettings.PaperSize = ps '设置纸张大小
 
             Dim PrintDia As New PrintDialog()
-            PrintDia.Document = DS
+            PrintDia.Document = document
             Dim DiaResult As DialogResult = PrintDia.ShowDialog
             If DiaResult = Windows.Forms.DialogResult.OK Then
-                DS.Print()
+                document.Print()
             End If
         Catch ex As Exception
             MsgBox("打印错误，打印失败！请联系相关技术人员。", MsgBoxStyle.Critical, "错误")

@@ -62,8 +62,6 @@ Public Class XMLTest
         ' Writes the whole document back, replacing the file.
         doc.Save(strPathConfig)
 
-        Exit Sub
-
     End Sub
 
     Private Sub XMLTest_Load(sender As Object, e As EventArgs) Handles Me.Load
