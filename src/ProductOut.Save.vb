@@ -9,8 +9,6 @@ Partial Public Class ProductOut
 
         TotalPrice = 0.0
         TotalNum = 0.0
-        RowCount = 0
-        Row = 0
         RowCount = ProductOutDataGridView.Rows.Count
         For Row = 0 To RowCount - 1
             ' Cells 4 and 5 hold price and quantity as text, and multiplying the strings relies on
